@@ -628,7 +628,7 @@ err_handel:
         If My.Forms.frmA.Lbl1.Text = "ECD Serial :" Then MsgBox("قفل نرم افزاری یافت نشد", MsgBoxStyle.Critical)
         ' End stops the whole application on the spot, so no later line here runs and this form is
         ' not closed through the normal Close path.
-        If Not My.Forms.main_parent.kamya Then End
+        If Not My.Forms.mainform.kamya Then End
         Lir.Items.Clear()
         If chk_long_beam.Checked Then
             draw_beams_dg1_old_method()

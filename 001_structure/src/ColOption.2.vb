@@ -210,7 +210,7 @@ Partial Public Class ColOption
 
         ' End stops the whole process at once. The rest of this handler, the drawing and the
         ' re-enabling below never run, and no form closing events are raised.
-        If main_parent.kamya = 0 Then
+        If mainform.kamya = 0 Then
             End
 
         End If

@@ -31,7 +31,7 @@ Module Floor_M
         Dim i, j, countA As Integer
         Dim b(999) As String
         Dim temp As String
-        Dim temp_array = ""
+        Dim temp_array As Object = ""
         countA = 0
         For i = 0 To Ne2k
             ' DoEvents keeps the form responsive during long scans, and it also lets other UI
@@ -133,7 +133,7 @@ end_found:
         Dim i, j, countA As Integer
         Dim b(999) As String
         Dim temp As String
-        Dim temp_array = ""
+        Dim temp_array As Object = ""
         countA = 0
         For i = 0 To Ne2k
             Application.DoEvents()
@@ -211,7 +211,7 @@ end_found:
         Dim i, j, countA As Integer
         Dim b(999) As String
         Dim temp As String
-        Dim temp_array = ""
+        Dim temp_array As Object = ""
         countA = 0
         For i = 0 To Ne2k
             Application.DoEvents()
@@ -283,7 +283,7 @@ end_found:
         Dim i, j, countA As Integer
         Dim b(999) As String
         Dim temp As String
-        Dim temp_array = ""
+        Dim temp_array As Object = ""
         countA = 0
         For i = 0 To Ne2k
             Application.DoEvents()
@@ -399,7 +399,7 @@ end_found:
             Dim i, j, countA As Integer
             Dim b(999) As String
             Dim temp As String
-            Dim temp_array = ""
+            Dim temp_array As Object = ""
             Dim m As Integer
             countA = 0
             For i = 0 To Ne2k
@@ -482,7 +482,7 @@ end_found:
             Dim i, j, countA As Integer
             Dim b(999) As String
             Dim temp As String
-            Dim temp_array = ""
+            Dim temp_array As Object = ""
             Dim m, n As Integer
             countA = 0
             For i = 0 To Ne2k

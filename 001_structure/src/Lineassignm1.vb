@@ -1925,7 +1925,7 @@ Module Lineassignm1
         Return SerialNumber
     End Function
     ''' <summary>
-    ''' Shows a wait message and runs the registration check. If main_parent.kamya is still
+    ''' Shows a wait message and runs the registration check. If mainform.kamya is still
     ''' False, Register opens; if it is False after that dialog too, the message is shown and
     ''' End stops the program.
     ''' </summary>
@@ -1943,8 +1943,8 @@ Module Lineassignm1
         mainform.Text = "Easy Concrete Detailing (ECD)"
         frmA.Lbl1.Text = frmA.Lbl1.Text & Register.SerkecdECD1
         Register.kam_se_ch_last()
-        If main_parent.kamya = False Then Register.ShowDialog()
-        If main_parent.kamya = False Then
+        If mainform.kamya = False Then Register.ShowDialog()
+        If mainform.kamya = False Then
             If MsgBox(MSG1, MsgBoxStyle.Critical, "Error") = MsgBoxResult.Ok Then
                 End
             End If
@@ -2256,26 +2256,26 @@ Module Lineassignm1
                 ' column above. Option 3 is the larger bar size of this column and the one
                 ' above, times one of two factors chosen by whether that size is at most 2. If
                 ' no option is checked, OverL1 keeps the previous column's value.
-                If mainform.ColOption.R_lap1.Checked = True Then
+                If ColOption.R_lap1.Checked = True Then
 
-                    OverL1 = Val(mainform.ColOption.txt_overlap1.Text)
-                ElseIf mainform.ColOption.R_lap2.Checked = True Then
-                    OverL1 = (Val(mainform.ColOption.txt_overlap1.Text)) * (Val(ColumnLine(Sut, 98)))
-                ElseIf mainform.ColOption.R_lap3.Checked = True Then
+                    OverL1 = Val(ColOption.txt_overlap1.Text)
+                ElseIf ColOption.R_lap2.Checked = True Then
+                    OverL1 = (Val(ColOption.txt_overlap1.Text)) * (Val(ColumnLine(Sut, 98)))
+                ElseIf ColOption.R_lap3.Checked = True Then
                     OverL1 = (Math.Max(Val(ColumnLine(Sut, 21)), Val(ColumnLine(Sut, 99))))
                     If OverL1 <= 2 Then
-                        OverL1 = OverL1 * (Val(mainform.ColOption.txt_overlap2.Text))
+                        OverL1 = OverL1 * (Val(ColOption.txt_overlap2.Text))
                     Else
-                        OverL1 = OverL1 * (Val(mainform.ColOption.txt_overlap3.Text))
+                        OverL1 = OverL1 * (Val(ColOption.txt_overlap3.Text))
                     End If
                 End If
                 ' A rounding step of 0 skips the rounding, which Mazrab_B_UP needs because it
                 ' cannot finish with a step of 0. Example: 25 × 50 = 1250 with step 100
                 ' becomes 1300.
-                If (Val(mainform.ColOption.txt_o_round.Text)) = 0 Then
+                If (Val(ColOption.txt_o_round.Text)) = 0 Then
 
                 Else
-                    OverL1 = Mazrab_B_UP(OverL1, Val(mainform.ColOption.txt_o_round.Text))
+                    OverL1 = Mazrab_B_UP(OverL1, Val(ColOption.txt_o_round.Text))
                 End If
 
             End If
@@ -2451,7 +2451,7 @@ Module Lineassignm1
             Next j
         Next i
         ' With type grouping off, every count is reset to 1, which also clears the "T" marks.
-        If mainform.ColOption.Chk_type_col.Checked = False Then
+        If ColOption.Chk_type_col.Checked = False Then
             For i = 1 To nCol
                 Application.DoEvents()
 

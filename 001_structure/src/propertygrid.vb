@@ -1,5 +1,5 @@
 ''' <summary>
-''' Field initializers read the frmA and main_parent labels when an instance is created, so later
+''' Field initializers read the frmA and mainform status labels when an instance is created, so later
 ''' label changes are not shown.
 ''' </summary>
 Public Class propertygrid
@@ -18,9 +18,9 @@ Public Class propertygrid
     ''' <summary>
     ''' The same rule applies with 13 here, then 7 and 6 in the next two lines.
     ''' </summary>
-    Private _greetingText3 As String = main_parent.LabelItem1.Text.Remove(0, main_parent.LabelItem1.Text.Length - (main_parent.LabelItem1.Text.Length - 13))
-    Private _greetingText4 As String = main_parent.LabelItem3.Text.Remove(0, main_parent.LabelItem3.Text.Length - (main_parent.LabelItem3.Text.Length - 7))
-    Private _greetingText5 As String = main_parent.LabelItem5.Text.Remove(0, main_parent.LabelItem5.Text.Length - (main_parent.LabelItem5.Text.Length - 6))
+    Private _greetingText3 As String = mainform.ToolStripStatusLabel1.Text.Remove(0, mainform.ToolStripStatusLabel1.Text.Length - (mainform.ToolStripStatusLabel1.Text.Length - 13))
+    Private _greetingText4 As String = mainform.ToolStripStatusLabel3.Text.Remove(0, mainform.ToolStripStatusLabel3.Text.Length - (mainform.ToolStripStatusLabel3.Text.Length - 7))
+    Private _greetingText5 As String = mainform.ToolStripStatusLabel5.Text.Remove(0, mainform.ToolStripStatusLabel5.Text.Length - (mainform.ToolStripStatusLabel5.Text.Length - 6))
 
     ''' <summary>
     ''' ReadOnly(True) stops edits in the grid only. The setters still work from code.

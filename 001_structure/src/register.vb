@@ -154,7 +154,7 @@ Public Class register
             Dim xu2 As String = coderequired.ToString.ToLower
 
             If Val(xu1) = Val(xu2) Then
-                main_parent.kamya = True
+                mainform.kamya = True
             End If
         End If
 

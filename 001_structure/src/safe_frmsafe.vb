@@ -157,7 +157,7 @@ Public Class safe_frmsafe
             MsgBox("قفل نرم افزاری یافت نشد", 16)
         End If
         ' End stops the whole application at once, without raising the form closing events.
-        If main_parent.kamya = False Then
+        If mainform.kamya = False Then
             End
         End If
         Me.UseWaitCursor = True

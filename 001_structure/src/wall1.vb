@@ -6,7 +6,7 @@ Public Class wall1
         End If
         ' End terminates the whole application, not only this dialog. The message box above only
         ' informs and does not stop execution.
-        If main_parent.kamya = False Then End
+        If mainform.kamya = False Then End
         Cad1.Focus()
         Me.Close()
         Call Draw_wall_1()
@@ -398,7 +398,7 @@ Public Class wall1
         If frmA.Lbl1.Text = "ECD Serial :" Then
             MsgBox("قفل نرم افزاری یافت نشد", MsgBoxStyle.Critical)
         End If
-        If main_parent.kamya = False Then End
+        If mainform.kamya = False Then End
         Cad1.Focus()
         ' The cursor is restored before the dialog closes, so Draw_wall_1 runs with the default
         ' cursor.
