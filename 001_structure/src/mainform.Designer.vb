@@ -128,7 +128,7 @@ Partial Class mainform
         '
         Me.ToolStripStatusLabel3.Name = "ToolStripStatusLabel3"
         Me.ToolStripStatusLabel3.Size = New System.Drawing.Size(69, 36)
-        Me.ToolStripStatusLabel3.Text = "Unit"
+        Me.ToolStripStatusLabel3.Text = "Unit : "
         '
         'ToolStripStatusLabel4
         '
@@ -140,7 +140,7 @@ Partial Class mainform
         '
         Me.ToolStripStatusLabel5.Name = "ToolStripStatusLabel5"
         Me.ToolStripStatusLabel5.Size = New System.Drawing.Size(82, 36)
-        Me.ToolStripStatusLabel5.Text = "Code"
+        Me.ToolStripStatusLabel5.Text = "Code: "
         '
         'ImageList1
         '
