@@ -135,7 +135,7 @@ Module stair
         id = CadAddPolyline(Cad1.hDwg, 0, 0)
         CadEntityPutColor(id, 20)
         ' ---------------------------------------------- Stair Kneshin ------------------------------------------------------
-        For i = 0 To Int((c(16) - c(20)) / Val(stair_form.t_s_kh.Text))
+        For i = 0 To Int((c(16) - c(15)) / Val(stair_form.t_s_kh.Text))
             ' Each circle is a distribution bar. Its diameter is entered in mm and drawing units
             ' are cm, so the radius is 0.5*phi/10; phi 10 gives 0.5. The centre is raised one
             ' radius so the circle sits on the main bar. The loop draws Int(length/spacing)+1
@@ -233,16 +233,16 @@ Module stair
         id = CadAddHatch(Cad1.hDwg, My.Application.Info.DirectoryPath & "\hatches.pat", "Solid", 20, 0)
         CadEntityPutColor(id, 130)
         ' -------------------------------  draw line & annotaion -------------------------------------------------------------
-        id = CadAddLine(Cad1.hDwg, c(1), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(9), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
+        id = CadAddLine(Cad1.hDwg, c(1), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(3), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
         id = CadAddLine(Cad1.hDwg, c(1), -Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(1), Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
-        id = CadAddLine(Cad1.hDwg, c(9), -Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(9), Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
-        id = CadAddText2(Cad1.hDwg, Val(stair_form.ts_wslab1.Text) & "cm", (c(9) + c(1)) / 2, 1 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, 1, Val(stair_form.ts_hslab.Text) / 2.1, 0.8, 0, 0)
+        id = CadAddLine(Cad1.hDwg, c(3), -Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(3), Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
+        id = CadAddText2(Cad1.hDwg, Val(stair_form.ts_wslab1.Text) & "cm", (c(3) + c(1)) / 2, 1 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, 1, Val(stair_form.ts_hslab.Text) / 2.1, 0.8, 0, 0)
 
-        id = CadAddLine(Cad1.hDwg, c(9), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(4), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
-        id = CadAddLine(Cad1.hDwg, c(9), -Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(9), Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
+        id = CadAddLine(Cad1.hDwg, c(3), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(4), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
+        id = CadAddLine(Cad1.hDwg, c(3), -Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(3), Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
         id = CadAddLine(Cad1.hDwg, c(4), -Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(4), Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
         ' The label shows count times tread, for example "10*30=300cm".
-        id = CadAddText2(Cad1.hDwg, Val(stair_form.ts_n.Text) & "*" & Val(stair_form.ts_skaf.Text) & "=" & Val(stair_form.ts_n.Text) * Val(stair_form.ts_skaf.Text) & "cm", (c(9) + c(4)) / 2, 1 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, 1, Val(stair_form.ts_hslab.Text) / 2.1, 0.8, 0, 0)
+        id = CadAddText2(Cad1.hDwg, Val(stair_form.ts_n.Text) & "*" & Val(stair_form.ts_skaf.Text) & "=" & Val(stair_form.ts_n.Text) * Val(stair_form.ts_skaf.Text) & "cm", (c(3) + c(4)) / 2, 1 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, 1, Val(stair_form.ts_hslab.Text) / 2.1, 0.8, 0, 0)
 
         id = CadAddLine(Cad1.hDwg, c(4), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(7), d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
         id = CadAddLine(Cad1.hDwg, c(4), -Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0, c(4), Val(stair_form.ts_hslab.Text) / 5 + d(1) - 3 * Val(stair_form.ts_hslab.Text), 0)
