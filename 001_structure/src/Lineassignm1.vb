@@ -1142,13 +1142,13 @@ Module Lineassignm1
                 For j = 1 To nBeam
                     Application.DoEvents()
 
-                    If BeamLine(j, 8) = E2kw(i, 8) Then
+                    If Val(BeamLine(j, 8)) = Val(E2kw(i, 8)) Then
                         If E2kw(i, 6).Trim(""""c) = "Y" Then
                             BeamLine(j, 12) = (E2kw(i, 4).Trim(""""c))
 
                         End If
                     End If
-                    If BeamLine(j, 10) = E2kw(i, 8) Then
+                    If Val(BeamLine(j, 10)) = Val(E2kw(i, 8)) Then
                         If E2kw(i, 6).Trim(""""c) = "Y" Then
                             BeamLine(j, 14) = (E2kw(i, 4).Trim(""""c))
 
