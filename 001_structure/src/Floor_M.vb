@@ -115,11 +115,9 @@ end_found:
                     proptype_1(n_store, 3) = E2kw(i + 1, 8).Trim(Chr(34))
                     proptype_1(n_store, 4) = E2kw(i + 2, 6).Trim(Chr(34))
                 End If
-                ' n_proptype_1 is only written on a match, so with no matching rows it keeps its
-                ' earlier value.
-                n_proptype_1 = n_store
             End If
         Next
+        n_proptype_1 = n_store
 
         ' The 2013 readers append after n_proptype_1, so they must run after the main property
         ' pass, slabs first and then decks.
