@@ -192,12 +192,12 @@ Partial Public Class ColOption
         End If
     End Sub
 
-    Private Sub ButtonX3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonX3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX3.Click, Button1.Click
         Me.Close()
 
     End Sub
 
-    Private Sub ButtonX4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonX4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX4.Click, Button2.Click
         Me.UseWaitCursor = True
         ButtonX4.Enabled = False
 
@@ -231,7 +231,7 @@ Partial Public Class ColOption
         ButtonX4.Enabled = True
     End Sub
 
-    Private Sub ButtonX2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonX2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX2.Click
 
         ' Asks for confirmation first; answering No leaves the dialog as it is.
         If MsgBox("آیا میخواهید داده های پیش فرض را فراخوانی کنید؟", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -245,7 +245,7 @@ Partial Public Class ColOption
     ''' The line order is therefore the whole format: adding, removing or moving a field shifts
     ''' every later value for anything that reads the file back by position.
     ''' </summary>
-    Private Sub ButtonX1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonX1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX1.Click
         Try
 
             Dim mypath As String
@@ -438,7 +438,7 @@ Partial Public Class ColOption
     Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub ButtonX5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonX5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX5.Click
         Try
             ' The folder name is relative, so it resolves against the current working directory,
             ' not the program folder used by the save.
@@ -461,7 +461,7 @@ Partial Public Class ColOption
     ''' critical length, 6 cm link spacing inside it and 12 cm elsewhere, in the units the headers
     ''' give.
     ''' </summary>
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_khamut_dasti.CheckedChanged
         Dim x As Integer
         If chk_khamut_dasti.Checked = True Then
             Me.DG_story.ColumnCount = 3
@@ -504,7 +504,7 @@ Partial Public Class ColOption
     ''' <summary>
     ''' Recolours each pair of rows white and light yellow every time rows are added.
     ''' </summary>
-    Private Sub DG_story_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
+    Private Sub DG_story_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DG_story.RowsAdded
         ' Any assignment that fails is skipped without notice and the loop carries on.
         On Error Resume Next
         Dim x As Integer
@@ -520,5 +520,214 @@ Partial Public Class ColOption
 
     Private Sub DG_story_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
 
+    End Sub
+
+    ''' <summary>
+    ''' On the first load the border list is read from the Borders folder beside the program and
+    ''' the settings from column.bravovia.ir (the defaults when there is no such file). Every load
+    ''' then refills the colour and line weight lists from the numbers in the "8" boxes.
+    ''' </summary>
+    Private Sub ColOption_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' A failing step is skipped and the dialog still opens, as in the beam dialog.
+        On Error Resume Next
+        Call langu()
+        ' first_time_load starts False, so here it is set once the first load is done.
+        If first_time_load = False Then
+            combokadrcol.Items.Clear()
+            combokadrcol.Items.Add("Default")
+            If IO.Directory.Exists(Application.StartupPath & "\Borders") Then
+                For Each fiKadr As String In IO.Directory.GetFiles(Application.StartupPath & "\Borders", "*.dxf")
+                    combokadrcol.Items.Add(IO.Path.GetFileName(fiKadr))
+                Next
+            End If
+            combokadrcol.SelectedIndex = 0
+            If IO.File.Exists(My.Application.Info.DirectoryPath & "\column.bravovia.ir") Then
+                ' The option buttons' handlers reset the lengths read before them; the second
+                ' pass finds the buttons already set and puts the saved lengths back.
+                column_load_values()
+                column_load_values()
+            Else
+                column_default_values()
+            End If
+            first_time_load = True
+        End If
+        Call cadcolor()
+        If comffont.Text = "" Then comffont.Text = "simplex.vcf"
+        txtsc_TextChanged(txtsc, e)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the six colour lists (1 to 254, with the swatches of mainform.ImageList1) and the
+    ''' three line weight lists (10 to 140, with the samples of mainform.ImageList2), and selects
+    ''' in each the number its "8" box holds.
+    ''' </summary>
+    Private Sub cadcolor()
+        Dim combos() As ImageComboBox.ImageComboBox = {comcolc, combarlc, combardc, comdimc, comfc, Comlisto, comcolt, combarlt, combardt}
+        Dim values() As ComboBox = {comcolc8, combarlc8, combardc8, comdimc8, comfc8, Comlisto8, comcolt88, combarlt88, combardt88}
+        For c As Integer = 0 To 8
+            ' Clearing the list copies an empty text into its "8" box, so the number is kept first.
+            Dim value As String = values(c).Text
+            combos(c).Items.Clear()
+            combos(c).DrawMode = Windows.Forms.DrawMode.OwnerDrawVariable
+            combos(c).Indent = 20
+            combos(c).ItemHeight = 15
+            If c < 6 Then
+                combos(c).ImageList = mainform.ImageList1
+                For k As Integer = 0 To 253
+                    combos(c).Items.Add(New ImageComboBox.ImageComboBoxItem With {.ImageIndex = k, .Text = " " & k + 1})
+                Next
+                combos(c).SelectedIndex = Val(value) - 1
+            Else
+                ' The samples are 1, 2, 4, 6, ... 14 wide, so 30 and 40 share the sample 4.
+                combos(c).ImageList = mainform.ImageList2
+                For k As Integer = 1 To 14
+                    combos(c).Items.Add(New ImageComboBox.ImageComboBoxItem With {.ImageIndex = If(k < 3, k - 1, (k + 1) \ 2), .Text = " " & k * 10})
+                Next
+                combos(c).SelectedIndex = Val(value) / 10 - 1
+            End If
+        Next
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        ' The bar diameters chosen there replace fields 17, 18 and 21 of the DESIGN columns.
+        rebar.ShowDialog()
+    End Sub
+
+    Private Sub comcolc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comcolc.SelectedIndexChanged
+        comcolc8.Text = comcolc.Text
+    End Sub
+
+    Private Sub combarlc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combarlc.SelectedIndexChanged
+        combarlc8.Text = combarlc.Text
+    End Sub
+
+    Private Sub combardc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combardc.SelectedIndexChanged
+        combardc8.Text = combardc.Text
+    End Sub
+
+    Private Sub comdimc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comdimc.SelectedIndexChanged
+        comdimc8.Text = comdimc.Text
+    End Sub
+
+    Private Sub comfc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comfc.SelectedIndexChanged
+        comfc8.Text = comfc.Text
+    End Sub
+
+    Private Sub comcolt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comcolt.SelectedIndexChanged
+        comcolt88.Text = comcolt.Text
+    End Sub
+
+    Private Sub combarlt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combarlt.SelectedIndexChanged
+        combarlt88.Text = combarlt.Text
+    End Sub
+
+    Private Sub combardt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combardt.SelectedIndexChanged
+        combardt88.Text = combardt.Text
+    End Sub
+
+    Private Sub comffont_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comffont.SelectedIndexChanged
+        ' The sample pictures are in the order of the font list.
+        PictureBox_font.BackgroundImage = ImageListfont.Images(comffont.SelectedIndex)
+    End Sub
+
+    ''' <summary>
+    ''' Each factor divides the print scale: print scale 100 with factor 2 shows 1:50.
+    ''' </summary>
+    Private Sub txtsc_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsc.TextChanged, txthf.TextChanged, txtvf.TextChanged, txtsf.TextChanged
+        lblsp.Text = "1:" & Val(txtsc.Text)
+        lblhf.Text = "1:" & Math.Round(Val(txtsc.Text) / Val(txthf.Text), 3)
+        lblvf.Text = "1:" & Math.Round(Val(txtsc.Text) / Val(txtvf.Text), 3)
+        lblsf.Text = "1:" & Math.Round(Val(txtsc.Text) / Val(txtsf.Text), 3)
+    End Sub
+
+    ''' <summary>
+    ''' Each choice of unit for the top zone length loads its own default: 80 cm, 1/6 of the
+    ''' column height, or twice the larger side of the section.
+    ''' </summary>
+    Private Sub RB_mostaghim_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_mostaghim.CheckedChanged
+        If RB_mostaghim.Checked = True Then
+            txtkh3.Text = 80
+            Label21.Text = " cm"
+        End If
+    End Sub
+
+    Private Sub RB_ertefa_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_ertefa.CheckedChanged
+        If RB_ertefa.Checked = True Then
+            txtkh3.Text = 0.17
+            Label21.Text = " * L"
+        End If
+    End Sub
+
+    Private Sub Rb_d1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rb_d1.CheckedChanged
+        If Rb_d1.Checked = True Then
+            txtkh3.Text = 2
+            Label21.Text = " * h"
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same defaults for the bottom zone length, txtkh1.
+    ''' </summary>
+    Private Sub RB_mostaghim2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_mostaghim2.CheckedChanged
+        If RB_mostaghim2.Checked = True Then
+            txtkh1.Text = 80
+            Label35.Text = " cm"
+        End If
+    End Sub
+
+    Private Sub RB_ertefa2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_ertefa2.CheckedChanged
+        If RB_ertefa2.Checked = True Then
+            txtkh1.Text = 0.17
+            Label35.Text = " * L"
+        End If
+    End Sub
+
+    Private Sub Rb_d2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rb_d2.CheckedChanged
+        If Rb_d2.Checked = True Then
+            txtkh1.Text = 2
+            Label35.Text = " * h"
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The top link spacing follows the bottom one: 10 cm straight, or 0.25 × the smaller side.
+    ''' </summary>
+    Private Sub Rb_dkh_m_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rb_dkh_m_1.CheckedChanged
+        If Rb_dkh_m_1.Checked = True Then
+            txtlh3.Text = 10
+            Label26.Text = " cm"
+        End If
+    End Sub
+
+    Private Sub Rb_dkh_d_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rb_dkh_d_1.CheckedChanged
+        If Rb_dkh_d_1.Checked = True Then
+            txtlh3.Text = 0.25
+            Label26.Text = " * D"
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Choosing the user's parameters ticks CHK_kh_pa1 too. Leaving them does not untick it here,
+    ''' since unticking it selects the high plasticity rules over the choice just made.
+    ''' </summary>
+    Private Sub RB_karbar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_karbar.CheckedChanged
+        If RB_karbar.Checked = True Then CHK_kh_pa1.Checked = True
+    End Sub
+
+    ''' <summary>
+    ''' txt_overlap1 is a length in cm for a straight lap and a factor of the height of the column
+    ''' above for a lap toward the height; the two bar factors serve the lap toward the bars.
+    ''' </summary>
+    Private Sub R_lap1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R_lap1.CheckedChanged, R_lap2.CheckedChanged, R_lap3.CheckedChanged
+        txt_overlap1.Enabled = Not R_lap3.Checked
+        txt_overlap2.Enabled = R_lap3.Checked
+        txt_overlap3.Enabled = R_lap3.Checked
+        If R_lap2.Checked = True Then Label40.Text = " * H" Else Label40.Text = " cm"
+    End Sub
+
+    ''' <summary>
+    ''' These values are read when the columns are drawn; a change needs nothing else.
+    ''' </summary>
+    Private Sub Cfk_nkh_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cfk_nkh.CheckedChanged, RB_zyad.CheckedChanged, Label44.Click, PictureBox_font.Click, comdimc8.SelectedIndexChanged, comfc8.SelectedIndexChanged, txttp.TextChanged, txtkh1.TextChanged
     End Sub
 End Class
