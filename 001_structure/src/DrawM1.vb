@@ -818,7 +818,7 @@ ert3:
             Next
             CadSetCurLayerByName(Cad1.hDwg, "ECD_col_Text")
             CadAddText2(Cad1.hDwg, col_names(t), xa, ytop + 100, 0, 4, col_txt * 1.5, 0.8, 0, 0)
-            CadAddText2(Cad1.hDwg, "Type " & Type_Col(1, t), xa, ytop + 100 - col_txt * 2, 0, 4, col_txt, 0.8, 0, 0)
+            If ColOption.Chk_type_col.Checked = True Then CadAddText2(Cad1.hDwg, "Type " & Type_Col(1, t), xa, ytop + 100 - col_txt * 2, 0, 4, col_txt, 0.8, 0, 0)
             CadSetCurLayerByName(Cad1.hDwg, "ECD_col_axe")
             CadAddLine(Cad1.hDwg, xa, ylow + 100, 0, xa, ytop + 50, 0)
             CadAddText2(Cad1.hDwg, ColumnLine(rows(0), 11) & "-" & ColumnLine(rows(0), 12), xa, ylow + 100 - col_txt, 0, 4, col_txt, 0.8, 0, 0)
@@ -876,7 +876,8 @@ ert3:
             If i = 0 OrElse ColumnLine(i, 34) = "T" Then Continue For
             nT = nT + 1
             x = nT * cw
-            col_cell(x, 0, cw, hh, Type_Col(1, t), col_txt)
+            ' Untyped, each column is a type of its own.
+            col_cell(x, 0, cw, hh, If(ColOption.Chk_type_col.Checked, Type_Col(1, t), CStr(nT)), col_txt)
             col_cell(x, -hh, cw, hh, col_names(t), col_txt)
             For r = 0 To ks.Count - 1
                 y = -2 * hh - r * ch
