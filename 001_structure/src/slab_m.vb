@@ -44,7 +44,7 @@ Module slab_m
         Try
             Dim cmd As OleDbCommand
             Dim reader As OleDbDataReader
-            Dim counter As Integer
+            Dim counter As Integer = 1
             cmd = New OleDbCommand()
             reader = Nothing
             cmd.Connection = con
@@ -54,9 +54,9 @@ Module slab_m
 
 
             While reader.Read
-                ' The row counter is stored before it is incremented, so this holds the index of
-                ' the last row read, not the row count; loops run "1 To Slab_nConcSlabDesign"
-                ' inclusive.
+                ' Rows are stored from 1 and the counter before it is incremented, so this holds
+                ' both the index of the last row read and the row count; loops run
+                ' "1 To Slab_nConcSlabDesign" inclusive.
                 Slab_nConcSlabDesign = counter
                 Slab_ConcSlabDesign(counter, 1) = reader.GetValue(1).trim(" ")
                 Slab_ConcSlabDesign(counter, 2) = reader.GetValue(2).ToString.Trim(" ")
@@ -144,7 +144,7 @@ Module slab_m
                 End If
             End If
         Next mm1
-        Slab_nConcSlabDesign2_top = Slab_nConcSlabDesign2_top + dd
+        Slab_nConcSlabDesign2_top = dd
 
     End Sub
     Public Sub Slab_ConcSlabDesign2_Bot_sub(ByVal rebardistanceBot As Double, ByVal ASBot1 As Double, ByVal storyname As String, ByVal dia_taghviat_bot As Double)
@@ -197,7 +197,7 @@ Module slab_m
                 End If
             End If
         Next mm1
-        Slab_nConcSlabDesign2_bot = Slab_nConcSlabDesign2_bot + dd
+        Slab_nConcSlabDesign2_bot = dd
 
     End Sub
     Private Function Area_to_areatext_taghviat_slab(ByVal As0 As Double, ByVal dia_taghviat As Double, ByVal story As String) As String
