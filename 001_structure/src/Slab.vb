@@ -13,14 +13,16 @@ Public Class slab
         If first_time_load Then
             combokadrslab.Items.Clear()
             combokadrslab.Items.Add("Default")
-            ' The Borders folder must exist beside the executable, or GetFiles raises an
-            ' exception; the list becomes "Default" followed by each .dxf file name.
+            ' The list becomes "Default" followed by each .dxf file name of the Borders folder
+            ' beside the executable, if there is one.
             Dim di As New IO.DirectoryInfo(IO.Path.GetDirectoryName(Application.ExecutablePath) + "\Borders")
-            Dim aryFi As IO.FileInfo() = di.GetFiles("*.dxf")
-            Dim fi As IO.FileInfo
-            For Each fi In aryFi
-                combokadrslab.Items.Add(fi.Name)
-            Next
+            If di.Exists Then
+                Dim aryFi As IO.FileInfo() = di.GetFiles("*.dxf")
+                Dim fi As IO.FileInfo
+                For Each fi In aryFi
+                    combokadrslab.Items.Add(fi.Name)
+                Next
+            End If
             ' Setting Checked to True raises Cedit_CheckedChanged, which fills the story grid, so
             ' the grid is populated on first load without a direct call.
             Chk_edit.Checked = True
