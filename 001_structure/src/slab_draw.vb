@@ -475,6 +475,128 @@ Module slab_draw
     End Sub
 
     ''' <summary>
+    ''' Draws one storey's slab sections on the sheet at (x0_slab, Y0_slab): section A along A1-A2
+    ''' in the upper part and section B along B1-B2 below it, both laid flat from the x of A1 so
+    ''' that section A lines up with the plan. The slab is as thick as the storey's thickest floor.
+    ''' </summary>
+    Private Sub Draw_section_slab(x0_slab As Double, Y0_slab As Double, StoryName As String, dis_bartop As Double, f_dbartop As Double, dis_barbot As Double, f_dbarbot As Double)
+        Dim t As Double = 0
+        For i As Integer = 1 To _Data.nFloor
+            If _Data.Floor(i, 2).ToUpper = StoryName Then t = Math.Max(t, Val(_Data.Floor(i, 8)))
+        Next
+        Draw_section_cut("A", A1, A2, x0_slab + A1.X, Y0_slab + S_Hkadr * 0.75, StoryName, t, dis_bartop, f_dbartop, dis_barbot, f_dbarbot)
+        Draw_section_cut("B", B1, B2, x0_slab + A1.X, Y0_slab + S_Hkadr * 0.35, StoryName, t, dis_bartop, f_dbartop, dis_barbot, f_dbarbot)
+    End Sub
+
+    ''' <summary>
+    ''' One section along the cut C1-C2, its slab top at y0 and its start at x0: the slab band,
+    ''' the storey's beams the cut crosses, the top and bottom mesh with their labels, the
+    ''' additional bars and the dimensions. An additional bar whose strip crosses the cut shows as
+    ''' a dot; one whose strip runs along the cut, within half the strip's width, as a line.
+    ''' </summary>
+    Private Sub Draw_section_cut(SectionName As String, C1 As Point, C2 As Point, x0 As Double, y0 As Double, StoryName As String, t As Double, dis_bartop As Double, f_dbartop As Double, dis_barbot As Double, f_dbarbot As Double)
+        Dim N1 As Integer
+        Dim L As Double = length_line(C1, C2)
+        ' Bar lines are drawn one cover inside the slab faces.
+        Dim cover As Double = 2.5
+        Dim yb As Double = y0 - t
+        Dim D_max As Double = t
+        ' Distances along the cut where the dimension chain ticks: both ends and each beam.
+        Dim stations As New List(Of Double) From {0, L}
+
+        CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_slab")
+        CadClearVertices()
+        CadAddVertex(x0, y0, 0)
+        CadAddVertex(x0 + L, y0, 0)
+        CadAddVertex(x0 + L, yb, 0)
+        CadAddVertex(x0, yb, 0)
+        N1 = CadAddPolyline(Cad1.hDwg, 0, 1)
+
+        For i As Integer = 1 To _Data.nBeam
+            If _Data.BeamLine(i, 2).ToUpper = StoryName Then
+                Dim P1 As New Point(Val(_Data.BeamLine(i, 7)), Val(_Data.BeamLine(i, 8)))
+                Dim P2 As New Point(Val(_Data.BeamLine(i, 9)), Val(_Data.BeamLine(i, 10)))
+                If tow_line_segment_intersection(C1, C2, P1, P2, "is") = "True" Then
+                    ' The beam hangs below the slab at the crossing, B wide and D deep.
+                    Dim s As Double = tow_line_segment_intersection(C1, C2, P1, P2, "La")
+                    Dim b As Double = Val(_Data.BeamLine(i, 18))
+                    Dim D As Double = Val(_Data.BeamLine(i, 17))
+                    CadClearVertices()
+                    CadAddVertex(x0 + s - b / 2, yb, 0)
+                    CadAddVertex(x0 + s - b / 2, y0 - D, 0)
+                    CadAddVertex(x0 + s + b / 2, y0 - D, 0)
+                    CadAddVertex(x0 + s + b / 2, yb, 0)
+                    N1 = CadAddPolyline(Cad1.hDwg, 0, 0)
+                    stations.Add(s)
+                    D_max = Math.Max(D_max, D)
+                End If
+            End If
+        Next
+
+        CadSetCurLayerByName(Cad1.hDwg, "ECD_slab")
+        N1 = CadAddLine(Cad1.hDwg, x0, y0 - cover, 0, x0 + L, y0 - cover, 0)
+        N1 = CadAddLine(Cad1.hDwg, x0, yb + cover, 0, x0 + L, yb + cover, 0)
+        CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_text")
+        N1 = CadAddText2(Cad1.hDwg, "Section " & SectionName & "-" & SectionName & " : " & StoryName, x0, y0 + 60, 0, 0, 25, 0.8, 0, 0)
+        N1 = CadAddText2(Cad1.hDwg, "%%C" & f_dbartop * 10 & "@" & dis_bartop & "cm c/c (Top)", x0, y0 + 35, 0, 0, 10, 0.8, 0, 0)
+        N1 = CadAddText2(Cad1.hDwg, "%%C" & f_dbarbot * 10 & "@" & dis_barbot & "cm c/c (Bot.)", x0, y0 - D_max - 45, 0, 0, 10, 0.8, 0, 0)
+
+        ' k = 0 takes the top records, k = 1 the bottom ones.
+        For k As Integer = 0 To 1
+            Dim bars(,) As String = If(k = 0, slab_ConcSlabDesign2_top, slab_ConcSlabDesign2_Bot)
+            Dim yBar As Double = If(k = 0, y0 - cover - f_dbartop, yb + cover + f_dbarbot)
+            ' Labels of dots sit next to the slab face, labels of lines one text row further out.
+            Dim yText As Double = If(k = 0, y0 + 5, yb - 15)
+            Dim yText2 As Double = If(k = 0, y0 + 20, yb - 30)
+            For i As Integer = 1 To If(k = 0, slab_nConcSlabDesign2_top, slab_nConcSlabDesign2_bot)
+                If bars(i, 1) IsNot Nothing AndAlso bars(i, 11).ToUpper = StoryName Then
+                    Dim P1 As New Point(Val(bars(i, 4)), Val(bars(i, 5)))
+                    Dim P2 As New Point(Val(bars(i, 6)), Val(bars(i, 7)))
+                    Dim label As String = If(k = 0, "Top:" & bars(i, 9), "Bot.:" & bars(i, 10))
+                    Dim is1 As String = tow_line_segment_intersection(C1, C2, P1, P2, "is")
+                    If is1 = "True" Then
+                        Dim s As Double = tow_line_segment_intersection(C1, C2, P1, P2, "La")
+                        CadSetCurLayerByName(Cad1.hDwg, "ECD_slab")
+                        N1 = CadAddCircle(Cad1.hDwg, x0 + s, yBar, 0, If(k = 0, f_dbartop, f_dbarbot) / 2)
+                        CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_text")
+                        N1 = CadAddText2(Cad1.hDwg, label, x0 + s, yText, 0, 0, 10, 0.8, 0, 0)
+                    ElseIf is1 = "parallel" Then
+                        Dim w As Double = 0
+                        For j As Integer = 1 To slab_nConcSlabDesign
+                            If slab_ConcSlabDesign(j, 1) = bars(i, 1) And slab_ConcSlabDesign(j, 13).ToUpper = StoryName Then w = Val(slab_ConcSlabDesign(j, 3))
+                        Next
+                        ' Distance of the strip from the cut, and its ends as distances along the cut.
+                        Dim off As Double = Math.Abs((C2.X - C1.X) * (P1.Y - C1.Y) - (C2.Y - C1.Y) * (P1.X - C1.X)) / L
+                        Dim s1 As Double = ((P1.X - C1.X) * (C2.X - C1.X) + (P1.Y - C1.Y) * (C2.Y - C1.Y)) / L
+                        Dim s2 As Double = ((P2.X - C1.X) * (C2.X - C1.X) + (P2.Y - C1.Y) * (C2.Y - C1.Y)) / L
+                        If off <= w / 2 Then
+                            CadSetCurLayerByName(Cad1.hDwg, "ECD_slab")
+                            N1 = CadAddLine(Cad1.hDwg, x0 + s1, yBar, 0, x0 + s2, yBar, 0)
+                            CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_text")
+                            N1 = CadAddText2(Cad1.hDwg, label & ",L=" & Math.Round(Math.Abs(s2 - s1) * 0.01, 1), x0 + (s1 + s2) / 2, yText2, 0, 0, 10, 0.8, 0, 0)
+                        End If
+                    End If
+                End If
+            Next
+        Next
+
+        CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_dimension")
+        CadAddDimPoint(0, x0, yb, 0)
+        CadAddDimPoint(1, x0, y0, 0)
+        CadAddDimPoint(2, x0 - 20, yb, 0)
+        N1 = CadAddDim(Cad1.hDwg, 2)
+        CadDimPutText(N1, t)
+        stations.Sort()
+        For j As Integer = 0 To stations.Count - 2
+            CadAddDimPoint(0, x0 + stations(j), y0 - D_max, 0)
+            CadAddDimPoint(1, x0 + stations(j + 1), y0 - D_max, 0)
+            CadAddDimPoint(2, x0 + stations(j), y0 - D_max - 20, 0)
+            N1 = CadAddDim(Cad1.hDwg, 1)
+            CadDimPutText(N1, Math.Round(stations(j + 1) - stations(j), 1))
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Scales every entity on each slab layer about the origin by Sc, one layer at a time. Beam
     ''' layers are not touched here. The current layer is left set to ECD_slab_BarBOT_O.
     ''' </summary>
