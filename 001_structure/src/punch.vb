@@ -10,6 +10,7 @@ Public Class punch
         combo_col_situ.Items.Add(interior)
         combo_col_situ.Items.Add(exterior)
         combo_col_situ.Items.Add(corner)
+        combo_col_situ.SelectedIndex = 0
     End Sub
 
     Private Sub combo_col_situ_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_col_situ.SelectedIndexChanged
@@ -43,8 +44,7 @@ Public Class punch
         Exy = Val(txt_e.Text)
         fc = Val(txt_fc.Text)
         phi = 0.6
-        ' Indices follow the item order set in punch_load: interior, exterior, corner. With no
-        ' selection no case runs, and b0 keeps its last value, or zero on the first run.
+        ' Indices follow the item order set in punch_load: interior, exterior, corner.
         Select Case combo_col_situ.SelectedIndex
             Case 0
                 ' Example: a=b=400, d=300 gives 2*700 + 2*700 = 2800.
