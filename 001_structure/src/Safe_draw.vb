@@ -43,10 +43,11 @@ Partial Module Safe_draw
 
         Dim i As Integer
         '-------------------
+        maxx = 0
+        maxy = 0
         For i = 1 To S_nGridLines
-            ' maxx and maxy are module fields that are not reset here. They keep the largest
-            ' coordinate seen over this and any earlier call, compared per axis letter without
-            ' regard to case.
+            ' maxx and maxy keep the largest coordinate per axis letter, compared without regard
+            ' to case, and never fall below 0.
             If Val(S_GridLines(i, 4)) > maxy And S_GridLines(i, 2).ToUpper = "Y" Then
                 maxy = Val(S_GridLines(i, 4))
             End If
