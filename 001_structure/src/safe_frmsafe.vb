@@ -63,6 +63,12 @@ Public Class safe_frmsafe
         Me.combokind.Items(0) = kind_default
         Me.combokind.Items(1) = kind_layer
 
+        ' The saved settings, else the defaults (which also pick the strip footing in combokind).
+        If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\safe.bravovia.ir") Then
+            load_save_value()
+        Else
+            ButtonX4_Click(sender, e)
+        End If
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
