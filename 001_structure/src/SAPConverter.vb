@@ -130,7 +130,8 @@ Module sapconverter
             ' The pattern splits on single whitespace characters. A double-quoted run is matched
             ' whole and, being a captured group, comes back as one token with its quotes. So A "b
             ' c"  d gives the tokens A, "b c" and d. Runs of spaces yield empty strings, which the
-            ' loop skips, so fld counts only real tokens. Every step tokenizes this way.
+            ' loop skips, so fld counts only real tokens. Every step tokenizes its rows this way;
+            ' the header searches split on single spaces, so a quoted title gives one token a word.
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             fld = 0
             For Each stl In s2ksplit
@@ -181,7 +182,7 @@ Module sapconverter
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -201,13 +202,13 @@ Module sapconverter
             End If
         Next
         ' The table ends at the next line holding a TABLE: token anywhere on it, not only as its
-        ' first token; i2E gets that line's index. If there is no such line, the loop runs out and
-        ' i2E keeps its earlier value.
+        ' first token, or at END TABLE DATA; i2E gets that line's index. If there is no such line,
+        ' the loop runs out and i2E keeps its earlier value.
         For ii = i1F + 1 To Ns2k
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -286,7 +287,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -307,7 +308,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -375,7 +376,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -396,7 +397,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -470,7 +471,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -491,7 +492,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -569,7 +570,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -590,7 +591,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -660,7 +661,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -679,7 +680,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -755,7 +756,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -774,7 +775,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -890,7 +891,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -909,7 +910,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -993,7 +994,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -1012,7 +1013,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -1133,7 +1134,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -1152,7 +1153,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -1287,7 +1288,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -1310,7 +1311,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
@@ -1494,7 +1495,7 @@ TableEnd:
         Dim s2k(999) As String, s2ksplit As Object = ""
         maxs2kc = 0
         For ii = 0 To Ns2k
-            s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
+            s2ksplit = Split(S2kL(ii), " ")
             fld = 0
             For Each stl In s2ksplit
                 If stl <> "" Then
@@ -1517,7 +1518,7 @@ TableEnd:
             s2ksplit = Text.RegularExpressions.Regex.Split(S2kL(ii), "(""[^""]*"")|\s")
             For Each stl In s2ksplit
                 If stl <> "" Then
-                    If stl = "TABLE:" Then
+                    If stl = "TABLE:" Or S2kL(ii) = "END TABLE DATA" Then
                         i2E = ii
                         GoTo TableEnd
                     End If
