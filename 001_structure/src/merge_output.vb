@@ -82,10 +82,10 @@ Public Class merge_output
                     merg_access()
 
             End Select
-
-            Me.UseWaitCursor = False
-            Button4.Enabled = True
         End If
+
+        Me.UseWaitCursor = False
+        Button4.Enabled = True
     End Sub
 
 
@@ -305,7 +305,7 @@ Public Class merge_output
             End If
         Next
 
-        For m = 1 To oDT.Rows.Count - 1
+        For m = 0 To oDT.Rows.Count - 1
             If tables(m) <> "" Then
                 ' split_line with index 0 returns the first three words of the table name, so
                 ' names are matched on their leading words only.
