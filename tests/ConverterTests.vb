@@ -1,0 +1,86 @@
+Imports [structure].My.MyProject
+
+Public Class ConverterTests
+    Private Shared ReadOnly Samples As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../shared/samples")
+    Private Shared ReadOnly Work As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "converter_tests")).FullName
+
+    ''' <summary>Runs a step that ends with a message box, closes the box as the user would, and
+    ''' returns the number of boxes shown.</summary>
+    Private Shared Function CloseMessages(ByVal stepRun As Action) As Integer
+        Dim shown As Integer = 0
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.GetType().Name.Contains("MessageBox") Then shown += 1 : f.Close() : Exit For
+                               Next
+                           End Sub
+        t.Start()
+        stepRun()
+        t.Stop()
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub SapModelConvertsToTheFilesEnterDataLoads()
+        Forms.mainform.kamya = True
+        ' The lines as sap_to_etabs.Button6 leaves them, then what Button3 runs.
+        Dim s2k = File.ReadAllLines(Path.Combine(Samples, "frame.s2k"))
+        s2k.CopyTo(S2kL, 0)
+        Ns2k = s2k.Length
+        Forms.sap_to_etabs.txtsavepath.Text = Work
+        sap_s2k_to_e2k()
+        sap_s2k_to_txt()
+
+        Dim e2k = File.ReadAllLines(Path.Combine(Work, "ECD_temp.e2k"))
+        Array.Clear(E2kL, 0, E2kL.Length)
+        e2k.CopyTo(E2kL, 0)
+        Ne2k = e2k.Length - 1
+        Dim txt = File.ReadAllLines(Path.Combine(Work, "ECD_temp.txt"))
+        Array.Clear(TxtL, 0, TxtL.Length)
+        txt.CopyTo(TxtL, 0)
+        Ntxt = txt.Length - 1
+        load_line_assignment()
+        design1_load_data()
+
+        Assert.Equal({"STORY2", "STORY1", "BASE"}, {Story_name(1, 1), Story_name(2, 1), Story_name(3, 1)})
+        Assert.Equal({3, 8, 8}, {nStory, nCol, nBeam})
+        ' Column C5 on STORY2: section, grids, size, bars 3 x 3 of 2 cm, design As from the text.
+        Assert.Equal({"C5", "STORY2", "C50X50", "A", "1", "50", "3", "3", "2", "DESIGN", "25"},
+                     {1, 2, 3, 11, 12, 15, 17, 18, 21, 22, 27}.Select(Function(k) ColumnLine(1, k)))
+        ' Beam B9 on STORY1: section, length, and top / bottom As from the last table of the file.
+        Assert.Equal({"B9", "STORY1", "B40X50", "500", "9.5", "3.6"}, {1, 2, 3, 21, 24, 25}.Select(Function(k) BeamLine(1, k)))
+    End Sub
+
+    ''' <summary>Opens merge_output with the three paths as its Select buttons leave them.</summary>
+    Private Shared Function MergeForm(ByVal file1 As String, ByVal file2 As String, ByVal folder As String) As merge_output
+        Dim m = Forms.merge_output
+        m.Show()
+        For Each f In {"strFileName1", "strFileName2", "strsavepath"}.Zip({file1, file2, folder}, Function(n, v) Tuple.Create(n, v))
+            GetType(merge_output).GetField(f.Item1, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(m, f.Item2)
+        Next
+        Return m
+    End Function
+
+    <Fact>
+    Public Sub MergeKeepsTheLargerValueFieldByField()
+        Dim title = " C O N C R E T E   C O L U M N   D E S I G N   O U T P U T"
+        File.WriteAllLines(Path.Combine(Work, "frame100.txt"), {title, "  STORY2  C1  C50X50  0  25.000  DCON2  0.042  DCON2"})
+        File.WriteAllLines(Path.Combine(Work, "frame25.txt"), {title, "  STORY2  C1  C50X50  0  31.500  DCON5  0.030  DCON5"})
+        Dim m = MergeForm(Path.Combine(Work, "frame100.txt"), Path.Combine(Work, "frame25.txt"), Work)
+        Assert.Equal(1, CloseMessages(Sub() m.Button4.PerformClick()))
+        m.Close()
+
+        Dim merged = File.ReadAllLines(Path.Combine(Work, "ECD-merge_frame100.txt"))
+        Assert.Equal(title, merged(0))
+        Assert.Equal(" STORY2 C1 C50X50 0 31.5 DCON2 0.042 DCON2", merged(1))
+    End Sub
+
+    <Fact>
+    Public Sub MergeWithNoFileChosenAsksForThemAndCanBeRunAgain()
+        Dim m = MergeForm("", "", "")
+        Assert.Equal(1, CloseMessages(Sub() m.Button4.PerformClick()))
+        Assert.True(m.Button4.Enabled)
+        Assert.False(m.UseWaitCursor)
+        m.Close()
+    End Sub
+End Class
