@@ -20,9 +20,9 @@ Public Class StartTests
         MyProject.Forms.mainform.ToolStripStatusLabel1.Text = "Etabs Version9.7.4"
         MyProject.Forms.frmA.Show()
         Dim about As [structure].propertygrid = MyProject.Forms.frmA.PropertyGrid1.SelectedObject
+        Assert.Equal(MyProject.Forms.frmA.Lbl1.Text.Substring("ECD Serial :".Length), about.EcdSerial)
         MyProject.Forms.frmA.Close()
         Assert.StartsWith("ECD v", about.ApplicationName)
-        Assert.Equal("", about.EcdSerial)
         Assert.Equal("9.7.4", about.EtabsVersion)
     End Sub
 
