@@ -12,7 +12,7 @@ Public Class EnterDataTests
         Return Path.GetFullPath(Path.Combine(d.FullName, name))
     End Function
 
-    Private Shared Function load(ByVal version As Integer, ByVal e2k As String, ByVal frame As String) As filepath1
+    Private Shared Sub load(ByVal version As Integer, ByVal e2k As String, ByVal frame As String)
         [structure].My.MyProject.Forms.mainform.kamya = True
         Dim f As filepath1 = [structure].My.MyProject.Forms.filepath1
         f.ListLog.Items.Clear()
@@ -38,8 +38,7 @@ Public Class EnterDataTests
         ' Slab F1 of STORY1: 15 thick, centroid (250, 200).
         Assert.Equal({"F1", "STORY1", "SLAB15", "15", "250", "200"},
                      {Floor(2, 1), Floor(2, 2), Floor(2, 3), Floor(2, 8), Floor(2, 18), Floor(2, 19)})
-        Return f
-    End Function
+    End Sub
 
     <Fact>
     Public Sub Etabs9ModelWithFrameDesignText()
