@@ -122,9 +122,17 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property Border As New ElementStyle
     End Class
 
+    ''' <summary>A combo box that draws its items' text itself where the designer makes it owner-drawn.</summary>
     Public Class ComboBoxEx
         Inherits ComboBox
         Public Property Style As eDotNetBarStyle
+
+        Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
+            e.DrawBackground()
+            If e.Index >= 0 Then TextRenderer.DrawText(e.Graphics, Items(e.Index).ToString(), e.Font, e.Bounds.Location, e.ForeColor)
+            e.DrawFocusRectangle()
+            MyBase.OnDrawItem(e)
+        End Sub
     End Class
 
 End Namespace
