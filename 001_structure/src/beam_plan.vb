@@ -123,10 +123,8 @@ Partial Module beam_plan
         Next
         For i_row As Integer = 0 To Beamstory.DG1.RowCount - 1
             Dim Story_d_name As String = Beamstory.DG1.Rows(i_row).HeaderCell.Value
-            ' The header is compared as stored against the upper-cased combo text, so a
-            ' single-story selection matches only headers already in upper case.
             If Beamstory.combo_target_story_beam.Text.ToUpper = "ALL STORIES" Then
-            ElseIf Story_d_name = Beamstory.combo_target_story_beam.Text.ToUpper Then
+            ElseIf Story_d_name.ToUpper = Beamstory.combo_target_story_beam.Text.ToUpper Then
             Else
                 Continue For
             End If
@@ -1153,5 +1151,552 @@ Partial Module beam_plan
             CadApi.CadSetCurTStyleByName(Cad1.hDwg, "Style_ECD")
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' The beams DG1 row i_row lists, in the order calc_beams_dg1 takes them: cell by cell from
+    ''' cell 1, every beam of the row's story with that name.
+    ''' </summary>
+    Function dg1_row_beams(ByVal i_row As Integer) As List(Of Integer)
+        Dim beams As New List(Of Integer)
+        Dim story As String = CStr(Beamstory.DG1.Rows(i_row).HeaderCell.Value)
+        For j_cell As Integer = 1 To Beamstory.DG1.ColumnCount - 1
+            If Beamstory.DG1.Rows(i_row).Cells(j_cell).Value <> Nothing Then
+                For i As Integer = 1 To nBeam
+                    If BeamLine(i, 2).ToUpper = story.ToUpper And BeamLine(i, 1).ToUpper = CStr(Beamstory.DG1.Rows(i_row).Cells(j_cell).Value).ToUpper Then beams.Add(i)
+                Next
+            End If
+        Next
+        Return beams
+    End Function
+
+    ''' <summary>
+    ''' True when DG1 row i_row is on the story chosen in combo_target_story_beam, or all stories
+    ''' are chosen: the rows calc_beams_dg1 works out.
+    ''' </summary>
+    Function dg1_row_drawn(ByVal i_row As Integer) As Boolean
+        Dim target As String = Beamstory.combo_target_story_beam.Text.ToUpper
+        Return target = "ALL STORIES" Or CStr(Beamstory.DG1.Rows(i_row).HeaderCell.Value).ToUpper = target
+    End Function
+
+    ''' <summary>
+    ''' Works out what the beam drawings read: the continuous steel (45, 46), then
+    ''' calc_beams_dg1 (54-72) and the section numbers (74). The bar list starts empty.
+    ''' </summary>
+    Sub beams_dg1_prepare()
+        overall_bars_dg1()
+        calc_beams_dg1()
+        section_numbers()
+        Beamstory.N_sum_Li_beam_help = 0
+    End Sub
+
+    ''' <summary>
+    ''' Writes the continuous steel of each DG1 line, in cm^2, into BeamLine 45 (top) and 46
+    ''' (bottom) of all its beams, by the rule chosen on the overall-bar tab:
+    ''' RB1 carries the largest mid-span demand (26 top, 27 bottom), so the middle needs no extra
+    ''' bars; RB2 the code minimum 14 / Fy x B x d, Fy in kg/cm^2 and d the depth less the cover
+    ''' of that face; RB3 Txtdarsad percent of the line's largest demand (24/26/28 top, 25/27/29
+    ''' bottom). These three never go below asm_top / asm_bot. RB4 takes n bars of Ø mm from the
+    ''' story's DG_story row: cells 0 and 1 for the top, 2 and 3 for the bottom.
+    ''' Example: RB3 at 60 % of a 9.5 end demand gives 5.7 top, above the 5.08 floor.
+    ''' </summary>
+    Private Sub overall_bars_dg1()
+        Dim a_top, a_bot As Double
+        For i_row As Integer = 0 To Beamstory.DG1.RowCount - 1
+            a_top = 0
+            a_bot = 0
+            For Each i As Integer In dg1_row_beams(i_row)
+                If Beamstory.RB1.Checked Then
+                    a_top = Max(a_top, Val(BeamLine(i, 26)))
+                    a_bot = Max(a_bot, Val(BeamLine(i, 27)))
+                ElseIf Beamstory.RB2.Checked Then
+                    a_top = Max(a_top, 14 / Val(Beamstory.Txtfy.Text) * Val(BeamLine(i, 18)) * (Val(BeamLine(i, 17)) - Val(BeamLine(i, 19))))
+                    a_bot = Max(a_bot, 14 / Val(Beamstory.Txtfy.Text) * Val(BeamLine(i, 18)) * (Val(BeamLine(i, 17)) - Val(BeamLine(i, 20))))
+                ElseIf Beamstory.RB3.Checked Then
+                    a_top = Max(a_top, Val(Beamstory.Txtdarsad.Text) / 100 * Max(Val(BeamLine(i, 24)), Max(Val(BeamLine(i, 26)), Val(BeamLine(i, 28)))))
+                    a_bot = Max(a_bot, Val(Beamstory.Txtdarsad.Text) / 100 * Max(Val(BeamLine(i, 25)), Max(Val(BeamLine(i, 27)), Val(BeamLine(i, 29)))))
+                ElseIf Beamstory.RB4.Checked Then
+                    For Each r As DataGridViewRow In Beamstory.DG_story.Rows
+                        If BeamLine(i, 2).ToUpper = CStr(r.HeaderCell.Value).ToUpper Then
+                            a_top = Val(r.Cells(0).Value) * PI * (Val(r.Cells(1).Value) / 10) ^ 2 / 4
+                            a_bot = Val(r.Cells(2).Value) * PI * (Val(r.Cells(3).Value) / 10) ^ 2 / 4
+                        End If
+                    Next
+                End If
+            Next
+            If Not Beamstory.RB4.Checked Then
+                a_top = Max(a_top, Val(Beamstory.asm_top.Text))
+                a_bot = Max(a_bot, Val(Beamstory.asm_bot.Text))
+            End If
+            For Each i As Integer In dg1_row_beams(i_row)
+                BeamLine(i, 45) = Round(a_top, 2)
+                BeamLine(i, 46) = Round(a_bot, 2)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Numbers the distinct sections in BeamLine 74: beams alike in size (17, 18), bars (71, 72,
+    ''' 54-59) and link spacings (68-70) share a number. The beams of the DG1 lines drawn come
+    ''' first, in their order, so the drawn sections count up from 1.
+    ''' </summary>
+    Private Sub section_numbers()
+        Dim order As New List(Of Integer)
+        Dim n As Integer = 0
+        For i_row As Integer = 0 To Beamstory.DG1.RowCount - 1
+            If dg1_row_drawn(i_row) Then order.AddRange(dg1_row_beams(i_row))
+        Next
+        For i As Integer = 1 To nBeam
+            If Not order.Contains(i) Then order.Add(i)
+            BeamLine(i, 74) = ""
+        Next
+        For k As Integer = 0 To order.Count - 1
+            For j As Integer = 0 To k - 1
+                If section_key(order(j)) = section_key(order(k)) Then BeamLine(order(k), 74) = BeamLine(order(j), 74)
+            Next
+            If BeamLine(order(k), 74) = "" Then
+                n += 1
+                BeamLine(order(k), 74) = n
+            End If
+        Next
+    End Sub
+
+    Private Function section_key(ByVal i As Integer) As String
+        Dim key As String = ""
+        For Each c As Integer In {17, 18, 71, 72, 54, 55, 56, 57, 58, 59, 68, 69, 70}
+            key &= BeamLine(i, c) & "|"
+        Next
+        Return key
+    End Function
+
+    ''' <summary>
+    ''' The count and the diameter (cm) of a bar text n, co_mainbar_sign, Ø(mm), as
+    ''' calc_beams_dg1 writes them: "3%%C18" is 3 bars of 1.8. A text without the sign, such as
+    ''' an area "1.2cm^2" or "0", has no bars.
+    ''' </summary>
+    Function bar_count(ByVal t As String) As Integer
+        If InStr(t, Beamstory.co_mainbar_sign.Text) = 0 Then Return 0
+        Return Val(t)
+    End Function
+
+    Function bar_phi(ByVal t As String) As Double
+        Dim k As Integer = InStr(t, Beamstory.co_mainbar_sign.Text)
+        If k = 0 Then Return 0
+        Return Val(Mid(t, k + Beamstory.co_mainbar_sign.Text.Length)) / 10
+    End Function
+
+    ''' <summary>
+    ''' The length of a 90° hook of a bar of Ø db cm, from the bend tab: Max(txt_1_db90 x db,
+    ''' txt_2_db90 mm) up to Ø txt_db90_m mm, Max(txt_3_db90 x db, txt_4_db90 mm) above it.
+    ''' Example: Ø18 gives Max(16 x 1.8, 7.5) = 28.8 cm.
+    ''' </summary>
+    Function hook90(ByVal db As Double) As Double
+        If db * 10 <= Val(Beamstory.txt_db90_m.Text) Then
+            Return Max(Val(Beamstory.txt_1_db90.Text) * db, Val(Beamstory.txt_2_db90.Text) / 10)
+        End If
+        Return Max(Val(Beamstory.txt_3_db90.Text) * db, Val(Beamstory.txt_4_db90.Text) / 10)
+    End Function
+
+    ''' <summary>The 135° hook of a stirrup of Ø db cm: Max(txt_1_db135 x db, txt_2_db135 mm).</summary>
+    Function hook135(ByVal db As Double) As Double
+        Return Max(Val(Beamstory.txt_1_db135.Text) * db, Val(Beamstory.txt_2_db135.Text) / 10)
+    End Function
+
+    ''' <summary>
+    ''' The lap of a bar of Ø db cm from Beamstory.overlap_beam (Ø mm, bottom, top), 0 when no row
+    ''' has that diameter. Example: Ø16 laps 90 cm at the bottom and 120 at the top.
+    ''' </summary>
+    Function overlap_length(ByVal db As Double, ByVal top As Boolean) As Double
+        For r As Integer = 0 To Beamstory.n_overlap_beam - 1
+            If Val(Beamstory.overlap_beam(r, 0)) = Round(db * 10, 1) Then Return Val(Beamstory.overlap_beam(r, If(top, 2, 1)))
+        Next
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' The widths of the columns under beam i at its start and end (BeamLine 38/40, or 42/44 for
+    ''' a beam along the X grid lines, the same choice as calc_beams_dg1) and over it (37/39 or
+    ''' 41/43).
+    ''' </summary>
+    Sub support_widths(ByVal i As Integer, ByRef below_s As Double, ByRef below_e As Double, ByRef above_s As Double, ByRef above_e As Double)
+        Dim k As Integer = 41
+        If BeamLine(i, 11) = BeamLine(i, 13) And BeamLine(i, 12) <> BeamLine(i, 14) Then k = 37
+        above_s = Val(BeamLine(i, k))
+        below_s = Val(BeamLine(i, k + 1))
+        above_e = Val(BeamLine(i, k + 2))
+        below_e = Val(BeamLine(i, k + 3))
+    End Sub
+
+    ''' <summary>The deepest beam (BeamLine 17) of the project.</summary>
+    Function beam_depth_max() As Double
+        Dim d As Double = 0
+        For i As Integer = 1 To nBeam
+            d = Max(d, Val(BeamLine(i, 17)))
+        Next
+        Return d
+    End Function
+
+    ''' <summary>The text height of the beam drawings, 12 times txt_fontsize.</summary>
+    Function beam_text_height() As Double
+        Return 12 * Val(Beamstory.txt_fontsize.Text)
+    End Function
+
+    ''' <summary>The distance from one beam line to the next one under it.</summary>
+    Function beam_line_pitch() As Double
+        Return 2 * beam_depth_max() * Val(Beamstory.txtvf.Text) + 14 * beam_text_height()
+    End Function
+
+    ''' <summary>
+    ''' A stirrup zone's length from its text in BeamLine 65 or 67: "0.2*Beam lenght" is that
+    ''' share of the clear span Lc; "100cm", or "80m" for the user's straight length in cm, is
+    ''' the length itself.
+    ''' </summary>
+    Private Function zone_length(ByVal t As String, ByVal Lc As Double) As Double
+        If t.EndsWith("*Beam lenght") Then Return Val(t) * Lc
+        Return Val(t)
+    End Function
+
+    ''' <summary>Adds n bars of Ø db cm, L cm long, to Beamstory's bar list (mm, m, kg).</summary>
+    Private Sub bar_list_add(ByVal db As Double, ByVal n As Integer, ByVal L As Double)
+        If n = 0 Then Return
+        Beamstory.N_sum_Li_beam_help += 1
+        Beamstory.Sum_Li_beam_help(Beamstory.N_sum_Li_beam_help, 1) = Round(db * 10, 1)
+        Beamstory.Sum_Li_beam_help(Beamstory.N_sum_Li_beam_help, 2) = Round(n * L / 100, 2)
+        Beamstory.Sum_Li_beam_help(Beamstory.N_sum_Li_beam_help, 3) = Round(n * L / 100 * Bar_Weight(db * 10), 2)
+    End Sub
+
+    ''' <summary>
+    ''' Draws DG1 row i_row as one continuous beam line from (x0, y0) on, the spans end to end:
+    ''' lengths times txthf, depths times txtvf, the top face on y0. It draws the beams, the
+    ''' columns at their ends and a crossing beam (80-83); the continuous top and bottom bars
+    ''' (71, 72) with 90° hooks at the line's ends, the bottom ones lapped over each inner support
+    ''' and the top ones at the middle of each inner span, by overlap_length; the extra bars one
+    ''' layer inside: at the ends (54, 58 top, 55, 59 bottom) over 61 and 63 from the support
+    ''' centre, mid-span top (56) over the middle half, mid-span bottom (57) over 62 where
+    ''' calc_beams_dg1 places it; the stirrups of the three zones (65-67 long, 68-70 apart); the
+    ''' bar texts, the zone texts, the names and sizes, the title and the spans. An end extra at
+    ''' an inner support is written on both sides of it only with chk_taghviati_both. Every bar
+    ''' goes to the bar list. Returns the drawn length of the line.
+    ''' </summary>
+    Function draw_beam_line_dg1(ByVal i_row As Integer, ByVal x0 As Double, ByVal y0 As Double) As Double
+        Dim hDwg As Integer = Cad1.hDwg
+        Dim hs As Double = Val(Beamstory.txthf.Text)
+        Dim vs As Double = Val(Beamstory.txtvf.Text)
+        Dim h As Double = beam_text_height()
+        Dim beams As List(Of Integer) = dg1_row_beams(i_row)
+        Dim n As Integer = beams.Count
+        If n = 0 Then Return 0
+        Dim X As Func(Of Double, Double) = Function(v) x0 + v * hs
+        Dim Y As Func(Of Double, Double) = Function(v) y0 + v * vs
+        Dim xs(n + 1), L(n + 1), bs(n + 1), be(n + 1), a_s(n + 1), a_e(n + 1) As Double
+        Dim i, j, hEnt As Integer
+        For j = 1 To n
+            i = beams(j - 1)
+            L(j) = Val(BeamLine(i, 21))
+            xs(j + 1) = xs(j) + L(j)
+            support_widths(i, bs(j), be(j), a_s(j), a_e(j))
+        Next
+        Dim i1 As Integer = beams(0)
+        Dim ct As Double = Val(BeamLine(i1, 19))
+        Dim cb As Double = Val(BeamLine(i1, 20))
+        Dim x_first As Double = -bs(1) / 2 + cb
+        Dim x_last As Double = xs(n + 1) + be(n) / 2 - cb
+        Dim phi_st As Double = Val(Beamstory.txtphikh.Text) / 10
+
+        CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Text")
+        CadApi.CadAddText2(hDwg, Beamstory.DG1.Rows(i_row).Cells(0).Value & "  " & BeamLine(i1, 2), X(x_first), Y(0) + 3.5 * h, 0, 0, 1.5 * h, 0.8, 0, 0)
+
+        Dim cuts_top As New List(Of Double), cuts_bot As New List(Of Double)
+        For j = 2 To n
+            cuts_bot.Add(xs(j))
+            If j < n Then cuts_top.Add(xs(j) + L(j) / 2)
+        Next
+        draw_overall_bar(BeamLine(i1, 71), x_first, x_last, -ct, -1, cuts_top, True, X, Y)
+        draw_overall_bar(BeamLine(i1, 72), x_first, x_last, cb - Val(BeamLine(i1, 17)), 1, cuts_bot, False, X, Y)
+
+        For j = 1 To n
+            i = beams(j - 1)
+            Dim D As Double = Val(BeamLine(i, 17))
+            Dim B As Double = Val(BeamLine(i, 18))
+            Dim fs As Double = xs(j) + bs(j) / 2
+            Dim fe As Double = xs(j + 1) - be(j) / 2
+            Dim xm As Double = xs(j) + L(j) / 2
+
+            CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Beam")
+            CadApi.CadAddLine(hDwg, X(fs), Y(0), 0, X(fe), Y(0), 0)
+            CadApi.CadAddLine(hDwg, X(fs), Y(-D), 0, X(fe), Y(-D), 0)
+            If BeamLine(i, 80) = "yes" Then
+                Dim xc As Double = xs(j) + Val(BeamLine(i, 81))
+                Dim w2 As Double = Val(BeamLine(i, 82)) / 2
+                CadClearVertices()
+                CadAddVertex(X(xc - w2), Y(0), 0)
+                CadAddVertex(X(xc - w2), Y(-Val(BeamLine(i, 83))), 0)
+                CadAddVertex(X(xc + w2), Y(-Val(BeamLine(i, 83))), 0)
+                CadAddVertex(X(xc + w2), Y(0), 0)
+                CadAddPolyline(hDwg, 0, 0)
+            End If
+
+            ' The columns at its start, and at its end for the last span: the one under the beam
+            ' down one depth, the one over it up one depth.
+            CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_column")
+            For Each sup As Double() In If(j = n, {New Double() {xs(j), bs(j), a_s(j)}, New Double() {xs(j + 1), be(j), a_e(j)}}, {New Double() {xs(j), bs(j), a_s(j)}})
+                For Each side As Integer In {-1, 1}
+                    If sup(1) > 0 Then CadApi.CadAddLine(hDwg, X(sup(0) + side * sup(1) / 2), Y(0), 0, X(sup(0) + side * sup(1) / 2), Y(-2 * D), 0)
+                    If sup(2) > 0 Then CadApi.CadAddLine(hDwg, X(sup(0) + side * sup(2) / 2), Y(-D), 0, X(sup(0) + side * sup(2) / 2), Y(D), 0)
+                Next
+            Next
+
+            Dim label_end As Boolean = j = n Or Beamstory.chk_taghviati_both.Checked
+            Dim L61 As Double = Val(BeamLine(i, 61))
+            Dim L62 As Double = Val(BeamLine(i, 62))
+            Dim L63 As Double = Val(BeamLine(i, 63))
+            Dim y_t2 As Double = -ct - 3
+            Dim y_b2 As Double = -D + cb + 3
+            Dim yt_txt As Double = Y(0) + 0.5 * h
+            Dim yb_txt As Double = Y(-D) - 0.5 * h
+            draw_extra_bar(BeamLine(i, 54), If(j = 1, x_first, xs(j)), xs(j) + L61, y_t2, -1, j = 1, False, True, yt_txt, X, Y)
+            draw_extra_bar(BeamLine(i, 58), xs(j + 1) - L63, If(j = n, x_last, xs(j + 1)), y_t2, -1, False, j = n, label_end, yt_txt, X, Y)
+            draw_extra_bar(BeamLine(i, 56), xs(j) + L(j) / 4, xs(j + 1) - L(j) / 4, y_t2, -1, False, False, True, yt_txt, X, Y)
+            draw_extra_bar(BeamLine(i, 55), If(j = 1, x_first, xs(j)), xs(j) + L61, y_b2, 1, j = 1, False, True, yb_txt, X, Y)
+            draw_extra_bar(BeamLine(i, 59), xs(j + 1) - L63, If(j = n, x_last, xs(j + 1)), y_b2, 1, False, j = n, label_end, yb_txt, X, Y)
+            If j = 1 Then
+                draw_extra_bar(BeamLine(i, 57), x_first, L62, y_b2, 1, True, False, True, yb_txt, X, Y)
+            ElseIf j = n Then
+                draw_extra_bar(BeamLine(i, 57), xs(j + 1) - L62, x_last, y_b2, 1, False, True, True, yb_txt, X, Y)
+            Else
+                draw_extra_bar(BeamLine(i, 57), xm - L62 / 2, xm + L62 / 2, y_b2, 1, False, False, True, yb_txt, X, Y)
+            End If
+
+            CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Bars_toptext")
+            CadApi.CadAddText2(hDwg, BeamLine(i, 71), X(xm), Y(0) + 2 * h, 0, 1, h, 0.8, 0, 0)
+            CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Bars_bottext")
+            CadApi.CadAddText2(hDwg, BeamLine(i, 72), X(xm), Y(-D) - 2 * h, 0, 7, h, 0.8, 0, 0)
+
+            ' The stirrups, evenly over each zone, no further apart than the zone's spacing.
+            Dim z1 As Double = zone_length(BeamLine(i, 65), fe - fs)
+            Dim z3 As Double = zone_length(BeamLine(i, 67), fe - fs)
+            Dim L_st As Double = 2 * (B - 2 * cb + D - ct - cb) + 2 * hook135(phi_st)
+            Dim zones(,) As Double = {{fs, fs + z1, Val(BeamLine(i, 68))}, {fs + z1, fe - z3, Val(BeamLine(i, 69))}, {fe - z3, fe, Val(BeamLine(i, 70))}}
+            For z As Integer = 0 To 2
+                Dim za As Double = zones(z, 0)
+                Dim zb As Double = zones(z, 1)
+                Dim s As Double = zones(z, 2)
+                If s <= 0 Or zb <= za Then Continue For
+                Dim cnt As Integer = Math.Ceiling(Round((zb - za) / s, 2))
+                CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Links")
+                For k As Integer = 0 To cnt - 1
+                    Dim xk As Double = za + (k + 0.5) * (zb - za) / cnt
+                    CadApi.CadAddLine(hDwg, X(xk), Y(-ct), 0, X(xk), Y(cb - D), 0)
+                Next
+                bar_list_add(phi_st, cnt, L_st)
+                CadApi.CadAddText2(hDwg, If(Beamstory.Cfk_nkh.Checked, cnt & " ", "") & Beamstory.co_shearbar_sign.Text & Val(Beamstory.txtphikh.Text) & "@" & s, X((za + zb) / 2), Y(-D) - 3.5 * h, 0, 7, h, 0.8, 0, 0)
+            Next
+
+            CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_beam_name")
+            CadApi.CadAddText2(hDwg, BeamLine(i, 1) & "  " & beam_size_text(i), X(xm), Y(-D) - 5 * h, 0, 7, h, 0.8, 0, 0)
+
+            CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Dimension")
+            CadAddDimPoint(0, X(xs(j)), Y(-2 * D) - 6.5 * h, 0)
+            CadAddDimPoint(1, X(xs(j + 1)), Y(-2 * D) - 6.5 * h, 0)
+            CadAddDimPoint(2, X(xs(j)), Y(-2 * D) - 6.5 * h, 0)
+            hEnt = CadAddDim(hDwg, 1)
+            CadDimPutText(hEnt, L(j))
+        Next
+        Return (x_last - x_first) * hs
+    End Function
+
+    ''' <summary>"BxD", or "DxB" when comboroyebeam reads HxW.</summary>
+    Function beam_size_text(ByVal i As Integer) As String
+        If Beamstory.comboroyebeam.Text = "HxW" Then Return BeamLine(i, 17) & "x" & BeamLine(i, 18)
+        Return BeamLine(i, 18) & "x" & BeamLine(i, 17)
+    End Function
+
+    ''' <summary>
+    ''' The continuous bars of text t from xa to xb at y, cut at cuts: each piece laps the next
+    ''' over the cut by the lap of its diameter and lies one bar inward (dir -1 down for the top
+    ''' bars, 1 up for the bottom ones), with 90° hooks inward at both ends of the line.
+    ''' </summary>
+    Private Sub draw_overall_bar(ByVal t As String, ByVal xa As Double, ByVal xb As Double, ByVal y As Double, ByVal dir As Integer, ByVal cuts As List(Of Double), ByVal top As Boolean, ByVal X As Func(Of Double, Double), ByVal Y_ As Func(Of Double, Double))
+        Dim hDwg As Integer = Cad1.hDwg
+        Dim db As Double = bar_phi(t)
+        Dim lap As Double = overlap_length(db, top)
+        Dim hook As Double = hook90(db)
+        Dim a As Double = xa
+        For k As Integer = 0 To cuts.Count
+            Dim b As Double = xb
+            If k < cuts.Count Then b = cuts(k) + lap / 2
+            Dim yk As Double = y + dir * (k Mod 2) * 2 * db
+            Dim L_bar As Double = b - a
+            CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Bars")
+            CadApi.CadAddLine(hDwg, X(a), Y_(yk), 0, X(b), Y_(yk), 0)
+            If k = 0 Then
+                CadApi.CadAddLine(hDwg, X(a), Y_(yk), 0, X(a), Y_(yk + dir * hook), 0)
+                L_bar += hook
+            End If
+            If k = cuts.Count Then
+                CadApi.CadAddLine(hDwg, X(b), Y_(yk), 0, X(b), Y_(yk + dir * hook), 0)
+                L_bar += hook
+            Else
+                CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Bars_dim")
+                CadApi.CadAddText2(hDwg, "Lap=" & lap, X(cuts(k)), Y_(y + dir * 2 * db) + dir * beam_text_height(), 0, 4, 0.8 * beam_text_height(), 0.8, 0, 0)
+                a = cuts(k) - lap / 2
+            End If
+            bar_list_add(db, bar_count(t), L_bar)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' One extra bar of text t from xa to xb at y, with a 90° hook inward (dir) at xa or xb when
+    ''' hook_a or hook_b, and when label its text and length at y_text, over the beam for the top
+    ''' bars and under it for the bottom ones. A text of 0 draws nothing.
+    ''' </summary>
+    Private Sub draw_extra_bar(ByVal t As String, ByVal xa As Double, ByVal xb As Double, ByVal y As Double, ByVal dir As Integer, ByVal hook_a As Boolean, ByVal hook_b As Boolean, ByVal label As Boolean, ByVal y_text As Double, ByVal X As Func(Of Double, Double), ByVal Y_ As Func(Of Double, Double))
+        If Val(t) = 0 Then Return
+        Dim hDwg As Integer = Cad1.hDwg
+        Dim db As Double = bar_phi(t)
+        Dim hook As Double = hook90(db)
+        Dim L_bar As Double = xb - xa
+        CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Bars")
+        CadApi.CadAddLine(hDwg, X(xa), Y_(y), 0, X(xb), Y_(y), 0)
+        If hook_a Then
+            CadApi.CadAddLine(hDwg, X(xa), Y_(y), 0, X(xa), Y_(y + dir * hook), 0)
+            L_bar += hook
+        End If
+        If hook_b Then
+            CadApi.CadAddLine(hDwg, X(xb), Y_(y), 0, X(xb), Y_(y + dir * hook), 0)
+            L_bar += hook
+        End If
+        bar_list_add(db, bar_count(t), L_bar)
+        If label Then
+            CadApi.CadSetCurLayerByName(hDwg, If(dir < 0, "ECD_Beam_Bars_toptext", "ECD_Beam_Bars_bottext"))
+            CadApi.CadAddText2(hDwg, t & " L=" & Round(L_bar), X((xa + xb) / 2), y_text, 0, If(dir < 0, 1, 7), beam_text_height(), 0.8, 0, 0)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Draws the section of beam i, txtsf times its size, with its bottom-left corner at (x, y):
+    ''' the outline; the stirrup (Ø txtphikh) with its 135° hooks; the continuous bars (71 top,
+    ''' 72 bottom) in the outer rows and, in the rows inside them, as many extra bars as the most
+    ''' the beam has (54/56/58 top, 55/57/59 bottom); the side bars of Ø txt_side_dia, one a side,
+    ''' when the depth reaches txt_side_depth; the title with the section number (74) and size;
+    ''' the bar and stirrup texts; and with chk_draw_overlap_dim the width, depth and top cover.
+    ''' Covers 19 and 20 are to the bars' centres; the sides take 20.
+    ''' </summary>
+    Sub draw_beam_section_madule(ByVal i As Integer, ByVal x As Double, ByVal y As Double)
+        Dim hDwg As Integer = Cad1.hDwg
+        Dim sf As Double = Val(Beamstory.txtsf.Text)
+        Dim h As Double = beam_text_height()
+        Dim D As Double = Val(BeamLine(i, 17))
+        Dim B As Double = Val(BeamLine(i, 18))
+        Dim ct As Double = Val(BeamLine(i, 19))
+        Dim cb As Double = Val(BeamLine(i, 20))
+        Dim phi_st As Double = Val(Beamstory.txtphikh.Text) / 10
+        Dim phi_t As Double = bar_phi(BeamLine(i, 71))
+        Dim phi_b As Double = bar_phi(BeamLine(i, 72))
+        Dim hEnt As Integer
+        Dim texts As New List(Of String)
+
+        CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Beam")
+        CadClearVertices()
+        CadAddVertex(x, y, 0)
+        CadAddVertex(x + B * sf, y, 0)
+        CadAddVertex(x + B * sf, y + D * sf, 0)
+        CadAddVertex(x, y + D * sf, 0)
+        CadAddPolyline(hDwg, 0, 1)
+
+        ' The stirrup round the bars, its two 135° hooks into the core from the top-left corner.
+        Dim xl As Double = x + (cb - phi_b / 2 - phi_st / 2) * sf
+        Dim xr As Double = x + B * sf - (cb - phi_b / 2 - phi_st / 2) * sf
+        Dim yl As Double = y + (cb - phi_b / 2 - phi_st / 2) * sf
+        Dim yt As Double = y + D * sf - (ct - phi_t / 2 - phi_st / 2) * sf
+        Dim hk As Double = hook135(phi_st) * sf / Sqrt(2)
+        CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Links")
+        CadClearVertices()
+        CadAddVertex(xl, yl, 0)
+        CadAddVertex(xr, yl, 0)
+        CadAddVertex(xr, yt, 0)
+        CadAddVertex(xl, yt, 0)
+        CadAddPolyline(hDwg, 0, 1)
+        CadApi.CadAddLine(hDwg, xl, yt - phi_st * sf, 0, xl + hk, yt - phi_st * sf - hk, 0)
+        CadApi.CadAddLine(hDwg, xl + phi_st * sf, yt, 0, xl + phi_st * sf + hk, yt - hk, 0)
+        CadApi.CadAddText2(hDwg, Beamstory.co_shearbar_sign.Text & Val(Beamstory.txtphikh.Text) & "@" & BeamLine(i, 68) & "/" & BeamLine(i, 69) & "/" & BeamLine(i, 70), x, y - 1.5 * h, 0, 6, h, 0.8, 0, 0)
+
+        ' The bars, each row spread between the side covers.
+        CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Bars")
+        Dim top_extra As String = most_bars(BeamLine(i, 54), BeamLine(i, 56), BeamLine(i, 58))
+        Dim bot_extra As String = most_bars(BeamLine(i, 55), BeamLine(i, 57), BeamLine(i, 59))
+        section_bar_row(bar_count(BeamLine(i, 71)), phi_t, x + cb * sf, x + (B - cb) * sf, y + (D - ct) * sf, sf)
+        section_bar_row(bar_count(top_extra), bar_phi(top_extra), x + cb * sf, x + (B - cb) * sf, y + (D - ct - 3) * sf, sf)
+        section_bar_row(bar_count(BeamLine(i, 72)), phi_b, x + cb * sf, x + (B - cb) * sf, y + cb * sf, sf)
+        section_bar_row(bar_count(bot_extra), bar_phi(bot_extra), x + cb * sf, x + (B - cb) * sf, y + (cb + 3) * sf, sf)
+        If D >= Val(Beamstory.txt_side_depth.Text) Then
+            section_bar_row(2, Val(Beamstory.txt_side_dia.Text) / 10, x + cb * sf, x + (B - cb) * sf, y + D / 2 * sf, sf)
+            CadApi.CadAddText2(hDwg, "2" & Beamstory.co_mainbar_sign.Text & Val(Beamstory.txt_side_dia.Text), x + B * sf + h, y + D / 2 * sf, 0, 3, h, 0.8, 0, 0)
+        End If
+
+        ' The texts beside the section: the top bars down from the top, the bottom ones up from
+        ' the bottom, the extras with where they lie.
+        CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Bars_toptext")
+        texts.Add(BeamLine(i, 71))
+        If Val(BeamLine(i, 54)) <> 0 Then texts.Add("+" & BeamLine(i, 54) & " (start)")
+        If Val(BeamLine(i, 56)) <> 0 Then texts.Add("+" & BeamLine(i, 56) & " (middle)")
+        If Val(BeamLine(i, 58)) <> 0 Then texts.Add("+" & BeamLine(i, 58) & " (end)")
+        For k As Integer = 0 To texts.Count - 1
+            CadApi.CadAddText2(hDwg, texts(k), x + B * sf + h, y + D * sf - k * 1.5 * h, 0, 6, h, 0.8, 0, 0)
+        Next
+        texts.Clear()
+        CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Bars_bottext")
+        texts.Add(BeamLine(i, 72))
+        If Val(BeamLine(i, 55)) <> 0 Then texts.Add("+" & BeamLine(i, 55) & " (start)")
+        If Val(BeamLine(i, 57)) <> 0 Then texts.Add("+" & BeamLine(i, 57) & " (middle)")
+        If Val(BeamLine(i, 59)) <> 0 Then texts.Add("+" & BeamLine(i, 59) & " (end)")
+        For k As Integer = 0 To texts.Count - 1
+            CadApi.CadAddText2(hDwg, texts(k), x + B * sf + h, y + k * 1.5 * h, 0, 0, h, 0.8, 0, 0)
+        Next
+
+        CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Text")
+        CadApi.CadAddText2(hDwg, "Section " & BeamLine(i, 74) & " : " & beam_size_text(i), x, y + D * sf + 1.5 * h, 0, 0, 1.5 * h, 0.8, 0, 0)
+
+        If Beamstory.chk_draw_overlap_dim.Checked Then
+            Dim c As Double = ct
+            If Val(Beamstory.txt_c_round.Text) <> 0 Then c = Mazrab_B(ct, Val(Beamstory.txt_c_round.Text))
+            CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_Dimension")
+            CadAddDimPoint(0, x, y - 3.5 * h, 0)
+            CadAddDimPoint(1, x + B * sf, y - 3.5 * h, 0)
+            CadAddDimPoint(2, x, y - 3.5 * h, 0)
+            hEnt = CadAddDim(hDwg, 1)
+            CadDimPutText(hEnt, B)
+            CadAddDimPoint(0, x - 2 * h, y, 0)
+            CadAddDimPoint(1, x - 2 * h, y + D * sf, 0)
+            CadAddDimPoint(2, x - 2 * h, y, 0)
+            hEnt = CadAddDim(hDwg, 2)
+            CadDimPutText(hEnt, D)
+            CadAddDimPoint(0, x - h, y + (D - ct) * sf, 0)
+            CadAddDimPoint(1, x - h, y + D * sf, 0)
+            CadAddDimPoint(2, x - h, y + (D - ct) * sf, 0)
+            hEnt = CadAddDim(hDwg, 2)
+            CadDimPutText(hEnt, c)
+        End If
+    End Sub
+
+    ''' <summary>Of the bar texts given, the one with the most bars ("" when none has bars).</summary>
+    Private Function most_bars(ByVal ParamArray t() As String) As String
+        Dim best As String = ""
+        For Each s As String In t
+            If bar_count(s) > bar_count(best) Then best = s
+        Next
+        Return best
+    End Function
+
+    ''' <summary>n solid bars of Ø db cm, sf times, evenly from xa to xb at y (one bar in the middle).</summary>
+    Private Sub section_bar_row(ByVal n As Integer, ByVal db As Double, ByVal xa As Double, ByVal xb As Double, ByVal y As Double, ByVal sf As Double)
+        Dim hDwg As Integer = Cad1.hDwg
+        If n = 0 Then Return
+        For k As Integer = 0 To n - 1
+            Dim xk As Double = (xa + xb) / 2
+            If n > 1 Then xk = xa + k * (xb - xa) / (n - 1)
+            CadAddHatchPath(hDwg, CadAddCircle(hDwg, xk, y, 0, db / 2 * sf))
+        Next
+        CadAddHatch(hDwg, My.Application.Info.DirectoryPath & "\hatches.pat", "Solid", 1, 0)
     End Sub
 End Module
