@@ -630,6 +630,8 @@ ert3:
 
         CadApi.CadSetCurLayerByName(Cad1.hDwg, "ECD_Beam_Text")
         CadApi2.CadSelectByLayer(Cad1.hDwg, -1)
+        CadApi2.CadSelScale(Cad1.hDwg, 0, 0, 0, Sc)
+        CadApi2.CadSelectByLayer(Cad1.hDwg, 0)
 
         CadApi.CadSetCurLayerByName(Cad1.hDwg, "ECD_Beam_Text_dimention")
         CadApi2.CadSelectByLayer(Cad1.hDwg, -1)
