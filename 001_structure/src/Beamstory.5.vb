@@ -765,4 +765,161 @@ err_handel:
 
     End Sub
 
+    ''' <summary>
+    ''' The older beam drawing, taken with chk_long_beam: each DG1 line of the chosen stories in
+    ''' its longitudinal section, with a key plan of its story beside it for each of its spans,
+    ''' that span in colour 20; txtkadrn lines to a page txtkadrw wide and txtkadrh high (times
+    ''' 100), the pages txtkadrdist apart and framed when chkuserkadr ("Default" a rectangle,
+    ''' else that file of the Borders folder). After the pages come the sections, the bar list
+    ''' when chk_list_bars, and the concrete volumes. Listofer_Beam gets each line's beams, Lir
+    ''' the lines drawn.
+    ''' </summary>
+    Sub draw_beams_dg1_old_method()
+        Dim hDwg As Integer = Cad1.hDwg
+        Dim minx, miny, maxx, maxy, xk, yl, x_page, phi_extra As Double
+        Dim b_s, b_e, a_s, a_e As Double
+        Dim k As Integer = 0
+        Dim target As String = combo_target_story_beam.Text.ToUpper
+        Dim sff As Double = beam_plan.beam_depth_max()
+        CadFileNew(hDwg, Cad1.hVecWnd)
+        DrawM1.beam_layers()
+        beam_plan.beams_dg1_prepare()
+        DrawM1.plan_extents(minx, miny, maxx, maxy)
+        ckadr_H = Val(txtkadrh.Text) * 100
+        ckadr_W = Val(txtkadrw.Text) * 100
+        ckadr_n = Val(txtkadrn.Text)
+        ckadr_d = Val(txtkadrdist.Text) * 100
+        For i As Integer = 1 To _Data.nBeam
+            For j As Integer = 1 To 99
+                _Data.Listofer_Beam(i, j) = ""
+            Next
+        Next
+        For i As Integer = 1 To 999
+            For j As Integer = 1 To 3
+                Sum_Li_beam(i, j) = ""
+            Next
+        Next
+
+        For r As Integer = 0 To DG1.RowCount - 1
+            If Not beam_plan.dg1_row_drawn(r) Then Continue For
+            x_page = (k \ ckadr_n) * (ckadr_W + ckadr_d)
+            If k Mod ckadr_n = 0 And chkuserkadr.Checked Then draw_border(x_page)
+            yl = ckadr_H - (k Mod ckadr_n + 0.35) * ckadr_H / ckadr_n
+            xk = x_page + 100
+            CadSetCurLayerByName(hDwg, "ECD_Beam_Beam")
+            For Each i As Integer In beam_plan.dg1_row_beams(r)
+                draw_all_beam_line(_Data.BeamLine(i, 1), _Data.BeamLine(i, 2), xk - minx * 0.07, yl - maxy * 0.07, "")
+                xk += (maxx - minx) * 0.07 + 50
+                beam_plan.support_widths(i, b_s, b_e, a_s, a_e)
+                phi_extra = 0
+                For c As Integer = 54 To 59
+                    phi_extra = Math.Max(phi_extra, beam_plan.bar_phi(_Data.BeamLine(i, c)))
+                Next
+                _Data.Listofer_Beam(i, 1) = _Data.BeamLine(i, 2)
+                _Data.Listofer_Beam(i, 2) = 1
+                _Data.Listofer_Beam(i, 3) = _Data.BeamLine(i, 1)
+                _Data.Listofer_Beam(i, 8) = Val(_Data.BeamLine(i, 21)) - (b_s + b_e) / 2
+                _Data.Listofer_Beam(i, 9) = _Data.BeamLine(i, 18)
+                _Data.Listofer_Beam(i, 10) = _Data.BeamLine(i, 17)
+                _Data.Listofer_Beam(i, 12) = beam_plan.bar_phi(_Data.BeamLine(i, 71)) * 10
+                _Data.Listofer_Beam(i, 14) = beam_plan.bar_phi(_Data.BeamLine(i, 72)) * 10
+                _Data.Listofer_Beam(i, 20) = phi_extra * 10
+                _Data.Listofer_Beam(i, 36) = Val(txtphikh.Text)
+            Next
+            beam_plan.draw_beam_line_dg1(r, xk + 50, yl)
+            Lir.Items.Add(DG1.Rows(r).Cells(0).Value & "  " & DG1.Rows(r).HeaderCell.Value)
+            k += 1
+        Next
+
+        x_page = Math.Ceiling(k / ckadr_n) * (ckadr_W + ckadr_d)
+        beam_plan.draw_beam_section(x_page, 10 * sff, If(target = "ALL STORIES", "ALL", target))
+        Sum_Li_beam_calc()
+        CadSetCurLayerByName(hDwg, "ECD_Beam_Listofer")
+        x_page += 2 * (3 * sff * Val(txtsf.Text) + sff) + 100
+        If chk_list_bars.Checked Then
+            Listofer_beam_draw_bars(x_page, ckadr_H)
+            x_page += 200
+        End If
+        Listofer_beam_draw_concrete(x_page, ckadr_H)
+        DrawM1.Scale1_beam(0.01)
+        CadRegen(hDwg)
+        DrawM1.RefreshCad()
+    End Sub
+
+    ''' <summary>
+    ''' A page border with its bottom-left corner at (x, 0), ckadr_W by ckadr_H: a rectangle for
+    ''' "Default", else the combokadrcol file of the Borders folder inserted there.
+    ''' </summary>
+    Private Sub draw_border(ByVal x As Double)
+        Dim hEnt As Integer
+        CadSetCurLayerByName(Cad1.hDwg, "0")
+        If combokadrcol.Text = "" Or combokadrcol.Text = "Default" Then
+            hEnt = CadAddRect(Cad1.hDwg, x + ckadr_W / 2, ckadr_H / 2, 0, ckadr_W, ckadr_H, 0)
+            CadEntityPutColor(hEnt, 50)
+        Else
+            Try
+                hEnt = CadAddBlockFile(Cad1.hDwg, "Borders/" & combokadrcol.Text)
+                CadBlockPutName(hEnt, "ECD_" & combokadrcol.Text)
+                CadAddInsBlock(Cad1.hDwg, 1, x, 0, 0, 1, 0)
+            Catch ex As Exception
+                MsgBox(Err.Description)
+            End Try
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Draws the bar list, as Listofer_beam_draw_concrete draws its table, top-left near (X0,
+    ''' Y0): one row a diameter of Sum_Li_beam with its length (m) and weight (kg), and the total
+    ''' weight. Sum_Li_beam_calc must have run.
+    ''' </summary>
+    Sub Listofer_beam_draw_bars(X0 As Single, Y0 As Single)
+        Dim a As Integer
+        Dim total As Single = 0
+        CadApi.CadAddTStyle(Cad1.hDwg, "style_list", "italic.vcf")
+        CadApi.CadSetCurTStyleByName(Cad1.hDwg, "style_list")
+        a = CadApi.CadAddText2(Cad1.hDwg, "List of Bars (Beams)", X0, Y0, 0, 3, 9, 0.8, 0, 0)
+        CadApi.CadEntityPutColor(a, Comlisto8.Text)
+        list_cell("Diameter (mm)", X0, X0 + 50, Y0, 1)
+        list_cell("Length (m)", X0 + 50, X0 + 100, Y0, 1)
+        list_cell("Weight (kg)", X0 + 100, X0 + 150, Y0, 1)
+        For j As Integer = 1 To N_sum_Li_beam
+            list_cell(Sum_Li_beam(j, 1), X0, X0 + 50, Y0, j + 1)
+            list_cell(Sum_Li_beam(j, 2), X0 + 50, X0 + 100, Y0, j + 1)
+            list_cell(Math.Round(Val(Sum_Li_beam(j, 3)), 2), X0 + 100, X0 + 150, Y0, j + 1)
+            total += Val(Sum_Li_beam(j, 3))
+        Next
+        list_cell(Math.Round(total, 2), X0 + 100, X0 + 150, Y0, N_sum_Li_beam + 2)
+    End Sub
+
+    ''' <summary>One cell of a list, from x1 to x2, in row k counted from 1 under Y0 - 10.</summary>
+    Private Sub list_cell(ByVal text As String, ByVal x1 As Single, ByVal x2 As Single, ByVal Y0 As Single, ByVal k As Integer)
+        Dim a As Integer
+        a = CadApi.CadAddLine(Cad1.hDwg, x1, Y0 - 10 - 10 * k, 0, x1, Y0 - 20 - 10 * k, 0)
+        a = CadApi.CadAddLine(Cad1.hDwg, x1, Y0 - 10 - 10 * k, 0, x2, Y0 - 10 - 10 * k, 0)
+        a = CadApi.CadAddLine(Cad1.hDwg, x2, Y0 - 10 - 10 * k, 0, x2, Y0 - 20 - 10 * k, 0)
+        a = CadApi.CadAddLine(Cad1.hDwg, x1, Y0 - 20 - 10 * k, 0, x2, Y0 - 20 - 10 * k, 0)
+        a = CadApi.CadAddText2(Cad1.hDwg, text, x1 + (x2 - x1) / 2 + 1, Y0 - 2 - 10 - 10 * k, 0, 7, 5, 0.8, 0, 0)
+        CadApi.CadEntityPutColor(a, Comlisto8.Text)
+    End Sub
+
+    ''' <summary>
+    ''' The hidden OK beside the hidden Cancel (Button3, which closes like ButtonX3): draws like
+    ''' ButtonX4. CheckBox1 enables it only while DG1 holds the lines.
+    ''' </summary>
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        ButtonX4_Click(sender, e)
+    End Sub
+
+    ''' <summary>Stripes the beam lines as DG_story_RowsAdded stripes the stories, every cell of a row.</summary>
+    Private Sub DG1_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DG1.RowsAdded
+        On Error Resume Next
+        Dim j, c As Integer
+        For j = 1 To (DG1.RowCount - 1) Step 2
+            For c = 0 To DG1.ColumnCount - 1
+                DG1.Rows(j).Cells(c).Style.BackColor = Color.LightYellow
+                DG1.Rows(j - 1).Cells(c).Style.BackColor = Color.White
+            Next
+        Next j
+    End Sub
+
 End Class
