@@ -702,4 +702,15 @@ Module slab_draw
         Return "err"
     End Function
 
+    ''' <summary>
+    ''' The framing plan of every storey of slab.DG_story under its slab plan: row k at x0 less
+    ''' (k + 1) frame widths and gaps, as draw_slab places the plans, at y0.
+    ''' </summary>
+    Sub DrawAx1_tirrizi_slab(x0 As Double, y0 As Double)
+        DrawM1.stories1()
+        For i As Integer = 0 To slab.DG_story.RowCount - 1
+            DrawM1.draw_story_plan(slab.DG_story.Rows(i).HeaderCell.Value.ToString, x0 - (i + 1) * (S_Wkadr + disbetweenboarde), y0)
+        Next
+    End Sub
+
 End Module
