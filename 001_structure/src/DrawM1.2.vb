@@ -181,7 +181,7 @@ Partial Module DrawM1
             End If
             ' Texts along the beam: the name on its upper side, the section number and the
             ' tie-beam words on the other. circle_line_intersection_tie's P1 is that upper side
-            ' for beams turned down to 0°, P2 for those turned up.
+            ' for a beam at 0° or turned clockwise, P2 for one turned counter-clockwise.
             Dim up As String = If(teta > 0, "P2", "P1")
             Dim down As String = If(teta > 0, "P1", "P2")
             Dim p1 As Point = circle_line_intersection_tie(mid, teta + 90, B / 2 + 0.3 * h, up)
