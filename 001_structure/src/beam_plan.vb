@@ -1242,22 +1242,16 @@ Partial Module beam_plan
     ''' </summary>
     Private Sub section_numbers()
         Dim order As New List(Of Integer)
-        Dim n As Integer = 0
+        Dim numbers As New Dictionary(Of String, Integer)
         For i_row As Integer = 0 To Beamstory.DG1.RowCount - 1
             If dg1_row_drawn(i_row) Then order.AddRange(dg1_row_beams(i_row))
         Next
         For i As Integer = 1 To nBeam
             If Not order.Contains(i) Then order.Add(i)
-            BeamLine(i, 74) = ""
         Next
-        For k As Integer = 0 To order.Count - 1
-            For j As Integer = 0 To k - 1
-                If section_key(order(j)) = section_key(order(k)) Then BeamLine(order(k), 74) = BeamLine(order(j), 74)
-            Next
-            If BeamLine(order(k), 74) = "" Then
-                n += 1
-                BeamLine(order(k), 74) = n
-            End If
+        For Each i As Integer In order
+            If Not numbers.ContainsKey(section_key(i)) Then numbers(section_key(i)) = numbers.Count + 1
+            BeamLine(i, 74) = numbers(section_key(i))
         Next
     End Sub
 
