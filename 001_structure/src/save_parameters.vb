@@ -683,8 +683,11 @@ Module save_parameters
                             .txttp.Text = b
                         Case 17
                             ' Must convert to Boolean. If it doesn't, the error is reported and
-                            ' the loop ends.
+                            ' the loop ends. Checking the box resets txtlrishe, so the length
+                            ' read from line 15 is put back afterwards.
+                            Dim lrishe As String = .txtlrishe.Text
                             .CheckBox1.Checked = b
+                            .txtlrishe.Text = lrishe
 
                     End Select
 

@@ -16,6 +16,14 @@ Public Class wall1
 
     Private Sub wall1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call lange()
+        ' The settings saved by ButtonX1 are read back when the file exists, otherwise the
+        ' defaults are set. Either way this comes before cadcolor, which selects the pickers from
+        ' the hidden colour and weight texts.
+        If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\wall.bravovia.ir") Then
+            Call save_parameters.wall_load_values()
+        Else
+            Call save_parameters.wall_default_values()
+        End If
         Call cadcolor()
         ' Each label shows the print scale divided by its factor: a scale of 100 with a factor of
         ' 2 shows "1:50". An empty or non-numeric factor makes Val return 0. The division is then

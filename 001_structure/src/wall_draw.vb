@@ -830,11 +830,11 @@ Module wall_draw
                         CadEntityPutColor(sh_id, Color_Az)
 
                         If Val(_Data.ShearWall(i, 13)) <> Val(_Data.ShearWall(i, 14)) Then
-                            sh_id = CadAddText2(Cad1.hDwg, "Corner bars:%%C" & Math.Round(Val(_Data.ShearWall(i, 13))) * 10, Dim_As + 20 + 2, Dim_As1 + 50 - sizeX, 0, 3, sizeX * 0.8, 0.8, 0, 0)
+                            sh_id = CadAddText2(Cad1.hDwg, "Corner bars:%%C" & Math.Round(Val(_Data.ShearWall(i, 13)), 1) * 10, Dim_As + 20 + 2, Dim_As1 + 50 - sizeX, 0, 3, sizeX * 0.8, 0.8, 0, 0)
                             CadEntityPutColor(sh_id, Color_Az)
                         End If
                     Else
-                        sh_id = CadAddText2(Cad1.hDwg, "%%C" & Math.Round(Val(_Data.ShearWall(i, 33))) * 10 & "@" & Val(_Data.ShearWall(i, 34)) & "cm", Dim_As + 20 + 2, Dim_As1 + 50, 0, 3, sizeX * 0.8, 0.8, 0, 0)
+                        sh_id = CadAddText2(Cad1.hDwg, "%%C" & Math.Round(Val(_Data.ShearWall(i, 33)), 1) * 10 & "@" & Val(_Data.ShearWall(i, 34)) & "cm", Dim_As + 20 + 2, Dim_As1 + 50, 0, 3, sizeX * 0.8, 0.8, 0, 0)
                         CadEntityPutColor(sh_id, Color_Az)
                     End If
 
