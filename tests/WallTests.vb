@@ -1,0 +1,96 @@
+''' <summary>
+''' Shear walls. tests/data/walls.e2k is a two-storey frame with two piers: P1 (uniform
+''' reinforcing, design) along grid 1 and P2 (general reinforcing, checked with the section designer
+''' section SDW2) along grid A; walls_pier.txt is their wall design text and walls_frame.txt the
+''' frame design text.
+''' </summary>
+Public Class WallTests
+    Friend Shared Function Data(ByVal name As String) As String
+        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until Directory.Exists(Path.Combine(d.FullName, "tests", "data"))
+            d = d.Parent
+        Loop
+        Return Path.Combine(d.FullName, "tests", "data", name)
+    End Function
+
+    ''' <summary>Puts the file's lines from index 0 and returns the last index, as _Data keeps it.</summary>
+    Private Shared Function ReadLines(ByVal name As String, ByVal lines() As String, ByVal nOld As Integer) As Integer
+        Array.Clear(lines, 0, nOld + 1)
+        Dim all = File.ReadAllLines(Data(name))
+        all.CopyTo(lines, 0)
+        Return all.Length - 1
+    End Function
+
+    ''' <summary>
+    ''' Reads the sample project, lets edit change its lines, and runs the loaders in the order of
+    ''' Enter Data.
+    ''' </summary>
+    Friend Shared Sub LoadProject(Optional ByVal edit As Action = Nothing)
+        [structure].My.MyProject.Forms.mainform.kamya = True
+        _Data.Etabs2013 = False
+        _Data.Ne2k = ReadLines("walls.e2k", _Data.E2kL, _Data.Ne2k)
+        _Data.Ntxt = ReadLines("walls_frame.txt", _Data.TxtL, _Data.Ntxt)
+        _Data.Ntxt2 = ReadLines("walls_pier.txt", _Data.Txt2L, _Data.Ntxt2)
+        If edit IsNot Nothing Then edit()
+        load_line_assignment()
+        design1_load_data()
+        wall1_m_load_data()
+        floor_m_load_data()
+    End Sub
+
+    <Fact>
+    Public Sub OkDrawsEveryPierWithTheBarsOfItsDesign()
+        Dim settings = Path.Combine([structure].My.Application.Info.DirectoryPath, "wall.bravovia.ir")
+        If File.Exists(settings) Then File.Delete(settings)
+        LoadProject()
+        Dim w = [structure].My.MyProject.Forms.wall1
+        Dim ok As EventHandler = Sub()
+                                     ' STORY1 allows vertical bars 10 cm apart at most.
+                                     w.DG_story.Rows(1).Cells(2).Value = "10"
+                                     w.ButtonX4.PerformClick()
+                                 End Sub
+        AddHandler w.Shown, ok
+        w.ShowDialog()
+        RemoveHandler w.Shown, ok
+
+        Dim d = CadDrawing.FromHandle([structure].My.MyProject.Forms.Cad1.hDwg)
+        Dim texts = d.Entities.Where(Function(e) e.Kind = "Text").Select(Function(e) e.Text).ToList()
+        ' One elevation per storey of each pier, at 1:100 of the drawing units.
+        Assert.Equal(2, texts.Where(Function(t) t = "P1(UNIFORM[D])").Count())
+        Assert.Equal(2, texts.Where(Function(t) t = "P2(GENERAL[C])").Count())
+        ' P1: horizontal bars from the shear area, vertical bars from the reinforcing ratio, spacing
+        ' rounded down to 2.5 cm; on STORY1 the vertical 12.5 is held to the storey's 10.
+        Assert.Contains("2X%%c10@15cm.c/c", texts)
+        Assert.Contains("2X%%c12@17.5cm.c/c", texts)
+        Assert.Contains("2X%%c10@12.5cm.c/c", texts)
+        Assert.Contains("2X%%c12@10cm.c/c", texts)
+        ' P2: horizontal bars from its shear area, vertical bars from SDW2.
+        Assert.Contains("2X%%c10@7.5cm.c/c", texts)
+        Assert.Contains("2X%%c10@10cm.c/c", texts)
+        ' Sections: one per bar layout of P1, and SDW2 with its edge and corner bars.
+        Assert.Contains("%%C12@17.5cm", texts)
+        Assert.Contains("%%C12@10cm", texts)
+        Assert.Contains("%%C12@20cm", texts)
+        Assert.Contains("Corner bars:%%C16", texts)
+        ' The 90 cm lap of P1's vertical bar above the storey's floor.
+        Dim lap = d.Entities.First(Function(e) e.Kind = "Polyline" AndAlso e.Points.Count = 4 AndAlso e.Color = 31).Points
+        Assert.Equal(0.9, lap(1).Y - lap(0).Y, 3)
+    End Sub
+
+    <Fact>
+    Public Sub SavedSettingsAreReadBackOnLoad()
+        Dim settings = Path.Combine([structure].My.Application.Info.DirectoryPath, "wall.bravovia.ir")
+        ' The lines in the order ButtonX1 writes them; the last is the check box state.
+        File.WriteAllLines(settings, {"50", "1", "2", "1", " 5", " 31", " 21", " 62", " 7", " 20", " 30", " 20", "romans.vcf", "1", "0.4", "60", "1"})
+        [structure].My.MyProject.Forms.wall1 = Nothing
+        Dim w = [structure].My.MyProject.Forms.wall1
+        w.Show()
+        File.Delete(settings)
+        Assert.Equal("50", w.txtsc.Text)
+        Assert.Equal("romans.vcf", w.comffont.Text)
+        ' Lap length as a share of the wall height: checking the box must not reset it.
+        Assert.True(w.CheckBox1.Checked)
+        Assert.Equal("0.4", w.txtlrishe.Text)
+        w.Close()
+    End Sub
+End Class
