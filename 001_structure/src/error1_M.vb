@@ -89,8 +89,7 @@ TableEndFound:
             End If
         Next
 
-        For Iitem = 1 To nCol
-            For i = 1 To Citem
+        For Iitem = 1 To (i2E - 1) - (i1F + 1)
                 ' The keyword may stand in field 4 or field 5. Tests run in the order Joint,
                 ' Beam/Column, Reinforcing, so each pass adds at most one row.
                 If Txtw(Iitem, 4) = "Joint" Then
@@ -132,7 +131,6 @@ TableEndFound:
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "Reinforcing required exceeds maximum allowed"
                 Else
                 End If
-            Next
         Next
     End Sub
 
@@ -209,8 +207,7 @@ TableEndFound:
             End If
         Next
 
-        For Iitem = 1 To nCol
-            For i = 1 To Citem
+        For Iitem = 1 To (i2E - 1) - (i1F + 1)
                 If Txtw(Iitem, 4) = "Joint" Then
                     error1.DG1.Rows.Add()
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(0).Value = "Column"
@@ -249,7 +246,6 @@ TableEndFound:
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "Reinforcing required exceeds maximum allowed"
                 Else
                 End If
-            Next
         Next
 
 
@@ -343,7 +339,6 @@ TableEndFound:
         Next
 
         For Iitem = 1 To (i2E - 1) - (i1F + 1)
-            For i As Single = 1 To Citem
                 If Txtw(Iitem, 5) = "Joint" Then
                     error1.DG1.Rows.Add()
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(0).Value = "Beam"
@@ -365,7 +360,6 @@ TableEndFound:
                 Else
                 End If
 
-            Next
         Next
 
     End Sub
@@ -455,7 +449,6 @@ TableEndFound:
         Next
 
         For Iitem = 1 To (i2E - 1) - (i1F + 1)
-            For i = 1 To Citem
                 If Txtw(Iitem, 5) = "Joint" Then
                     error1.DG1.Rows.Add()
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(0).Value = "Beam"
@@ -477,7 +470,6 @@ TableEndFound:
                 Else
                 End If
 
-            Next
         Next
 
     End Sub
@@ -517,9 +509,9 @@ TableEndFound:
                     ' Language 0 gives English and 1 gives Persian. Any other value still adds the
                     ' row, with an empty message.
                     If Val(Language) = 0 Then
-                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "Compression bar area =" & ColumnLine(Iitem, 27) & " > 0.08* Total section Area= " & 0.08 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
+                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "Compression bar area =" & ColumnLine(Iitem, 27) & " > 0.06* Total section Area= " & 0.06 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
                     ElseIf Val(Language) = 1 Then
-                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "سطح مقطع آرماتور فشاری =" & ColumnLine(Iitem, 27) & " > 0.08* سطح مقطع کل = " & 0.08 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
+                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "سطح مقطع آرماتور فشاری =" & ColumnLine(Iitem, 27) & " > 0.06* سطح مقطع کل = " & 0.06 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
                     End If
 
                 ElseIf Val(ColumnLine(Iitem, 27)) < 0.01 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16)) Then
@@ -537,30 +529,31 @@ TableEndFound:
             End If
             ' On CHECK rows the steel is counted from the bar layout. Fields 17 and 18 are taken
             ' as bars along each face, counted on two faces each. The 4 corner bars counted twice
-            ' are taken off, and the count is multiplied by field 21 as the area of one bar.
-            ' Example: 4 and 3 per face give 8 + 6 - 4 = 10 bars; at 3.14 per bar that is 31.4.
+            ' are taken off, and the count is multiplied by the area of one bar of the field 21
+            ' diameter. Example: 4 and 3 per face give 8 + 6 - 4 = 10 bars; a diameter of 2 gives
+            ' 3.14 per bar, so 31.4.
             If ColumnLine(Iitem, 22) = "CHECK" Then
 
-                If ((Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2) - 4) * Val(ColumnLine(Iitem, 21)) > 0.06 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16)) Then
+                If ((Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2) - 4) * circle_area(Val(ColumnLine(Iitem, 21))) > 0.06 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16)) Then
                     error1.DG1.Rows.Add()
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(0).Value = "Column"
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(1).Value = ColumnLine(Iitem, 1)
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(2).Value = ColumnLine(Iitem, 2)
                     If Val(Language) = 0 Then
-                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "Compression bar area =" & (Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2 - 4) * Val(ColumnLine(Iitem, 21)) & " > 0.06* Total section Area = " & 0.06 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
+                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "Compression bar area =" & (Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2 - 4) * circle_area(Val(ColumnLine(Iitem, 21))) & " > 0.06* Total section Area = " & 0.06 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
                     ElseIf Val(Language) = 1 Then
-                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "سطح مقطع آرماتور فشاری =" & (Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2 - 4) * Val(ColumnLine(Iitem, 21)) & " > 0.06* سطح مقطع کل = " & 0.06 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
+                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "سطح مقطع آرماتور فشاری =" & (Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2 - 4) * circle_area(Val(ColumnLine(Iitem, 21))) & " > 0.06* سطح مقطع کل = " & 0.06 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
                     End If
 
-                ElseIf ((Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2) - 4) * Val(ColumnLine(Iitem, 21)) < 0.01 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16)) Then
+                ElseIf ((Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2) - 4) * circle_area(Val(ColumnLine(Iitem, 21))) < 0.01 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16)) Then
                     error1.DG1.Rows.Add()
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(0).Value = "Column"
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(1).Value = ColumnLine(Iitem, 1)
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(2).Value = ColumnLine(Iitem, 2)
                     If Val(Language) = 0 Then
-                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "Compression bar area =" & (Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2 - 4) * Val(ColumnLine(Iitem, 21)) & " < 0.01* Total section Area = " & 0.01 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
+                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "Compression bar area =" & (Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2 - 4) * circle_area(Val(ColumnLine(Iitem, 21))) & " < 0.01* Total section Area = " & 0.01 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
                     ElseIf Val(Language) = 1 Then
-                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "سطح مقطع آرماتور فشاری =" & (Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2 - 4) * Val(ColumnLine(Iitem, 21)) & " < 0.01* سطح مقطع کل = " & 0.01 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
+                        error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(3).Value = "سطح مقطع آرماتور فشاری =" & (Val(ColumnLine(Iitem, 17)) * 2 + Val(ColumnLine(Iitem, 18)) * 2 - 4) * circle_area(Val(ColumnLine(Iitem, 21))) & " < 0.01* سطح مقطع کل = " & 0.01 * Val(ColumnLine(Iitem, 15)) * Val(ColumnLine(Iitem, 16))
                     End If
 
                 End If
@@ -798,8 +791,9 @@ CombosEndFound:
         If Etabs2013 = False Then
             For Iitem = 1 To (i2E - 1) - (i1F + 1)
                 ' Field 2 is the name. A name of 8 or more characters is listed, against the limit
-                ' of 7 in the message.
-                If Not E2kw(Iitem, 2).Trim(""""c).Length < 8 Then
+                ' of 7 in the message. A combination has one line per load case, so its name is
+                ' listed on its first line only.
+                If Not E2kw(Iitem, 2).Trim(""""c).Length < 8 And E2kw(Iitem, 2) <> E2kw(Iitem - 1, 2) Then
                     error1.DG1.Rows.Add()
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(0).Value = "COMBO"
                     error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(1).Value = E2kw(Iitem, 2).Trim(""""c)
