@@ -43,6 +43,8 @@ Public Class WallTests
         Dim settings = Path.Combine([structure].My.Application.Info.DirectoryPath, "wall.bravovia.ir")
         If File.Exists(settings) Then File.Delete(settings)
         LoadProject()
+        ' Loading ran the licence check, which put the serial after "ECD Serial :", so OK shows
+        ' no lock message.
         Dim w = [structure].My.MyProject.Forms.wall1
         Dim ok As EventHandler = Sub()
                                      ' STORY1 allows vertical bars 10 cm apart at most.
