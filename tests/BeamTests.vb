@@ -14,22 +14,19 @@ Public Class BeamTests
     End Function
 
     ''' <summary>
-    ''' Loads the sample with the loaders Enter Data runs and opens a fresh Beamstory, whose Load
-    ''' chains the beams into DG1 lines (one a beam here) and reads the lap table beside the
-    ''' program; the table Draw reads back into overlap_beam is given as Draw leaves it.
+    ''' Loads the sample as Enter Data does and opens a fresh Beamstory, whose Load chains the
+    ''' beams into DG1 lines (one a beam here) and reads the lap table beside the program; the
+    ''' table Draw reads back into overlap_beam is given as Draw leaves it.
     ''' </summary>
     Private Shared Function OpenBeamstory() As Beamstory
         [structure].My.MyProject.Forms.mainform.kamya = True
-        Dim e2k() As String = File.ReadAllLines(sample("model.e2k"))
-        Dim txt() As String = File.ReadAllLines(sample("model_frame.txt"))
-        e2k.CopyTo(_Data.E2kL, 0)
-        _Data.Ne2k = e2k.Length - 1
-        txt.CopyTo(_Data.TxtL, 0)
-        _Data.Ntxt = txt.Length - 1
-        Lineassignm1.load_line_assignment()
-        design1.design1_load_data()
-        wall1_M.wall1_m_load_data()
-        Floor_M.floor_m_load_data()
+        ' A new project starts in a new process; the loaders expect these tables empty.
+        For Each t As Array In {_Data.LineAssign, _Data.ColumnLine, _Data.BeamLine, _Data.Floor, DrawM1.Xdirection_axe, DrawM1.Ydirection_axe}
+            Array.Clear(t, 0, t.Length)
+        Next
+        Dim p As filepath1 = [structure].My.MyProject.Forms.filepath1
+        p.combo_etabsversion.SelectedIndex = 0
+        Assert.True(p.load_project(sample("model.e2k"), sample("model_frame.txt"), ""))
         Dim laps()() As String = {({"6", "40", "45"}), ({"8", "45", "60"}), ({"10", "60", "70"}), ({"12", "65", "85"}), ({"14", "80", "105"}), ({"16", "90", "120"}), ({"18", "100", "130"}), ({"20", "110", "145"}), ({"22", "160", "200"})}
         File.WriteAllLines(Path.Combine([structure].My.MyProject.Application.Info.DirectoryPath, "overlapbeam.bravovia.ir"), laps.Select(Function(r, k) k + 1 & "," & String.Join(",", r) & ","))
         [structure].My.MyProject.Forms.Beamstory = Nothing

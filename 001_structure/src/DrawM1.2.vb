@@ -141,7 +141,7 @@ Partial Module DrawM1
             If ColumnLine(i, 2).ToUpper <> story.ToUpper Then Continue For
             Dim p() As PointF = column_corners(i)
             CadApi.CadSetCurLayerByName(hDwg, "ECD_Beam_column")
-            If ColumnLine(i, 14).ToUpper.Contains("CIRCLE") Then
+            If InStr(ColumnLine(i, 14), "CIRCLE", CompareMethod.Text) > 0 Then
                 CadAddCircle(hDwg, x0 + Val(ColumnLine(i, 7)), y0 + Val(ColumnLine(i, 8)), 0, Val(ColumnLine(i, 15)) / 2)
             Else
                 CadClearVertices()
