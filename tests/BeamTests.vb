@@ -1,5 +1,5 @@
 ''' <summary>
-''' Beams: Beamstory's two drawings of the sample project (DrawM1.DrawAx1_tirrizi and
+''' Beams: Beamstory's Draw both ways on the sample project (DrawM1.DrawAx1_tirrizi and
 ''' draw_beams_dg1_old_method), the slab sheet's framing plans, and the rules they rest on. The
 ''' sample is read from ../shared/samples beside the repository root. Model units are cm and
 ''' every drawing ends scaled to m.
@@ -14,9 +14,8 @@ Public Class BeamTests
     End Function
 
     ''' <summary>
-    ''' Loads the sample as Enter Data does and opens a fresh Beamstory, whose Load chains the
-    ''' beams into DG1 lines (one a beam here) and reads the lap table beside the program; the
-    ''' table Draw reads back into overlap_beam is given as Draw leaves it.
+    ''' Loads the sample as Enter Data does, with the lap table Beamstory keeps beside the
+    ''' program, and gives a fresh Beamstory.
     ''' </summary>
     Private Shared Function OpenBeamstory() As Beamstory
         [structure].My.MyProject.Forms.mainform.kamya = True
@@ -27,18 +26,27 @@ Public Class BeamTests
         Dim p As filepath1 = [structure].My.MyProject.Forms.filepath1
         p.combo_etabsversion.SelectedIndex = 0
         Assert.True(p.load_project(sample("model.e2k"), sample("model_frame.txt"), ""))
-        Dim laps()() As String = {({"6", "40", "45"}), ({"8", "45", "60"}), ({"10", "60", "70"}), ({"12", "65", "85"}), ({"14", "80", "105"}), ({"16", "90", "120"}), ({"18", "100", "130"}), ({"20", "110", "145"}), ({"22", "160", "200"})}
-        File.WriteAllLines(Path.Combine([structure].My.MyProject.Application.Info.DirectoryPath, "overlapbeam.bravovia.ir"), laps.Select(Function(r, k) k + 1 & "," & String.Join(",", r) & ","))
+        File.WriteAllLines(Path.Combine([structure].My.MyProject.Application.Info.DirectoryPath, "overlapbeam.bravovia.ir"),
+                           {"1,6,40,45,", "2,8,45,60,", "3,10,60,70,", "4,12,65,85,", "5,14,80,105,", "6,16,90,120,", "7,18,100,130,", "8,20,110,145,", "9,22,160,200,"})
         [structure].My.MyProject.Forms.Beamstory = Nothing
-        Dim f As Beamstory = [structure].My.MyProject.Forms.Beamstory
-        f.Show()
-        For r As Integer = 0 To laps.Length - 1
-            For c As Integer = 0 To 2
-                f.overlap_beam(r, c) = laps(r)(c)
-            Next
-        Next
-        f.n_overlap_beam = laps.Length
-        Return f
+        Return [structure].My.MyProject.Forms.Beamstory
+    End Function
+
+    ''' <summary>
+    ''' Opens Beamstory as the main menu does, whose Load chains the beams into DG1 lines (one a
+    ''' beam here), lets edit set it up and presses Draw, the old way when old. Loading ran the
+    ''' licence check, which put the serial after "ECD Serial :", so Draw shows no lock message.
+    ''' </summary>
+    Private Shared Function PressDraw(f As Beamstory, old As Boolean, Optional edit As Action = Nothing) As CadDrawing
+        Dim draw As EventHandler = Sub()
+                                       If edit IsNot Nothing Then edit()
+                                       f.chk_long_beam.Checked = old
+                                       DirectCast(f.Controls.Find("ButtonX4", True)(0), Button).PerformClick()
+                                   End Sub
+        AddHandler f.Shown, draw
+        f.ShowDialog()
+        RemoveHandler f.Shown, draw
+        Return Drawing()
     End Function
 
     Private Shared Function Drawing() As CadDrawing
@@ -54,8 +62,7 @@ Public Class BeamTests
         Dim f As Beamstory = OpenBeamstory()
         ' A larger demand over the support of B2 on STORY1 makes a second section.
         _Data.BeamLine(6, 24) = "12"
-        DrawM1.DrawAx1_tirrizi()
-        Dim d As CadDrawing = Drawing()
+        Dim d As CadDrawing = PressDraw(f, False)
 
         ' One beam line a DG1 row, titled with its label and story.
         Assert.Equal(8, f.DG1.RowCount)
@@ -88,8 +95,7 @@ Public Class BeamTests
         Dim f As Beamstory = OpenBeamstory()
         f.chkuserkadr.Checked = True
         f.chk_list_bars.Checked = True
-        f.draw_beams_dg1_old_method()
-        Dim d As CadDrawing = Drawing()
+        Dim d As CadDrawing = PressDraw(f, True)
 
         Assert.Equal(8, f.Lir.Items.Count)
         ' Four lines to a 21 x 29.7 m page: two pages.
@@ -111,6 +117,7 @@ Public Class BeamTests
     <Fact>
     Public Sub ContinuousSteelFollowsTheChosenRule()
         Dim f As Beamstory = OpenBeamstory()
+        f.Show()
         ' Code minimum: 14 / 4000 x 40 x (50 - 4) = 6.44 cm2.
         f.RB2.Checked = True
         beam_plan.beams_dg1_prepare()
@@ -141,13 +148,13 @@ Public Class BeamTests
     <Fact>
     Public Sub LinesLapOverInnerSupportsAndKeepTheStirrupZones()
         Dim f As Beamstory = OpenBeamstory()
-        ' Three spans of 500 in the first line.
-        f.DG1.ColumnCount = 4
-        f.DG1.Rows(0).Cells(2).Value = "B3"
-        f.DG1.Rows(0).Cells(3).Value = "B1"
-        f.combo_target_story_beam.Text = "STORY2"
-        DrawM1.DrawAx1_tirrizi()
-        Dim d As CadDrawing = Drawing()
+        ' Three spans of 500 in the first line; STORY2 only.
+        Dim d As CadDrawing = PressDraw(f, False, Sub()
+                                                      f.DG1.ColumnCount = 4
+                                                      f.DG1.Rows(0).Cells(2).Value = "B3"
+                                                      f.DG1.Rows(0).Cells(3).Value = "B1"
+                                                      f.combo_target_story_beam.Text = "STORY2"
+                                                  End Sub)
         Dim bars As List(Of CadEntity) = d.OnLayer("ECD_Beam_Bars").Where(Function(e) e.Kind = "Line" AndAlso e.Points(0).Y = e.Points(1).Y).ToList()
         Dim starts As List(Of Single) = bars.Select(Function(e) e.Points(0).X).ToList()
         Dim ends As List(Of Single) = bars.Select(Function(e) e.Points(1).X).ToList()
@@ -170,7 +177,7 @@ Public Class BeamTests
 
     <Fact>
     Public Sub SlabSheetDrawsEachStoreysFramingPlanUnderItsSlabPlan()
-        OpenBeamstory().Close()
+        OpenBeamstory()
         Dim s As slab = [structure].My.MyProject.Forms.slab
         s.DG_story.ColumnCount = 6
         s.DG_story.RowCount = 2
