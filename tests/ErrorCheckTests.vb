@@ -25,21 +25,16 @@ Public Class ErrorCheckTests
 
     <Fact>
     Public Sub EachFaultOfTheProjectIsListedOnceInBothLanguages()
-        WallTests.LoadProject(Sub()
-                                  For i = 0 To _Data.Ntxt
-                                      Dim l = _Data.TxtL(i)
-                                      ' C1 on STORY1 needs 160 cm², over 6% of 50x50.
-                                      If l.Contains("STORY1     C1") Then _Data.TxtL(i) = l.Replace("31.500", "160.000")
-                                      ' C2 on STORY1 exceeds the maximum at its top, in a row past the
-                                      ' column count; C2 on STORY2 is missing from the design text.
-                                      If l.Contains("STORY1     C2") And l.Contains(" 300 ") Then _Data.TxtL(i) = "        STORY1     C2     C50X50       300   Reinforcing required exceeds maximum allowed"
-                                      If l.Contains("STORY2     C2") Then _Data.TxtL(i) = ""
-                                  Next
+        WallTests.LoadProject(Function(l)
+                                  ' C1 on STORY1 needs 160 cm², over 6% of 50x50.
+                                  If l.Contains("STORY1     C1") Then Return l.Replace("31.500", "160.000")
+                                  ' C2 on STORY1 exceeds the maximum at its top, in a row past the
+                                  ' column count; C2 on STORY2 is missing from the design text.
+                                  If l.Contains("STORY1     C2") And l.Contains(" 300 ") Then Return "        STORY1     C2     C50X50       300   Reinforcing required exceeds maximum allowed"
+                                  If l.Contains("STORY2     C2") Then Return ""
                                   ' A combination name longer than 7 characters, on its two lines.
-                                  For i = 0 To _Data.Ne2k
-                                      _Data.E2kL(i) = _Data.E2kL(i).Replace("DCON1", "DCONCRETE1")
-                                  Next
-                              End Sub)
+                                  Return l.Replace("DCON1", "DCONCRETE1")
+                              End Function)
         Dim language = _Data.Language
         _Data.Language = "0"
         Assert.Equal({"COMBO | DCONCRETE1 | - | Character lenght of Combo DCONCRETE1 is more than maximum allowed. Maximum character allowed for combo name is 7.",

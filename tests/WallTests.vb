@@ -13,29 +13,23 @@ Public Class WallTests
         Return Path.Combine(d.FullName, "tests", "data", name)
     End Function
 
-    ''' <summary>Puts the file's lines from index 0 and returns the last index, as _Data keeps it.</summary>
-    Private Shared Function ReadLines(ByVal name As String, ByVal lines() As String, ByVal nOld As Integer) As Integer
-        Array.Clear(lines, 0, nOld + 1)
-        Dim all = File.ReadAllLines(Data(name))
-        all.CopyTo(lines, 0)
-        Return all.Length - 1
-    End Function
-
     ''' <summary>
-    ''' Reads the sample project, lets edit change its lines, and runs the loaders in the order of
-    ''' Enter Data.
+    ''' Loads the sample project as Enter Data does, from copies whose lines edit may change. A new
+    ''' project starts in a new process, so the tables the loaders fill are emptied first.
     ''' </summary>
-    Friend Shared Sub LoadProject(Optional ByVal edit As Action = Nothing)
+    Friend Shared Sub LoadProject(Optional ByVal edit As Func(Of String, String) = Nothing)
         [structure].My.MyProject.Forms.mainform.kamya = True
-        _Data.Etabs2013 = False
-        _Data.Ne2k = ReadLines("walls.e2k", _Data.E2kL, _Data.Ne2k)
-        _Data.Ntxt = ReadLines("walls_frame.txt", _Data.TxtL, _Data.Ntxt)
-        _Data.Ntxt2 = ReadLines("walls_pier.txt", _Data.Txt2L, _Data.Ntxt2)
-        If edit IsNot Nothing Then edit()
-        load_line_assignment()
-        design1_load_data()
-        wall1_m_load_data()
-        floor_m_load_data()
+        For Each t As Array In {_Data.LineAssign, _Data.ColumnLine, _Data.BeamLine, _Data.Floor, DrawM1.Xdirection_axe, DrawM1.Ydirection_axe}
+            Array.Clear(t, 0, t.Length)
+        Next
+        Dim copies = Path.Combine(Path.GetTempPath(), "walls_project")
+        Directory.CreateDirectory(copies)
+        For Each name In {"walls.e2k", "walls_frame.txt", "walls_pier.txt"}
+            File.WriteAllLines(Path.Combine(copies, name), File.ReadAllLines(Data(name)).Select(If(edit, Function(l) l)))
+        Next
+        Dim p As filepath1 = [structure].My.MyProject.Forms.filepath1
+        p.combo_etabsversion.SelectedIndex = 0
+        Assert.True(p.load_project(Path.Combine(copies, "walls.e2k"), Path.Combine(copies, "walls_frame.txt"), Path.Combine(copies, "walls_pier.txt")))
     End Sub
 
     <Fact>
