@@ -579,7 +579,7 @@ L1:
         ToolStripMenuItem2.Text = "Exit"
         Button1.Text = "Enter Data"
         Button2.Text = "Shear Wall"
-        Button3.Text = "Draw axes"
+        Button3.Text = "Draw Stair"
         Button4.Text = "Draw Columns"
         Button5.Text = "Draw Beams"
         Button7.Text = "Tools"
@@ -601,7 +601,7 @@ L1:
 
         Button1.Text = "ورود داده ها"
         Button2.Text = "دیوار برشی"
-        Button3.Text = "ترسیم پلان تیر ریزی"
+        Button3.Text = "ترسیم پله"
         Button4.Text = "ترسیم ستون ها"
         Button5.Text = "ترسیم تیر ها"
         Button7.Text = "ابزار"
