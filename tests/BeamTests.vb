@@ -5,14 +5,6 @@
 ''' every drawing ends scaled to m.
 ''' </summary>
 Public Class BeamTests
-    Private Shared Function sample(ByVal name As String) As String
-        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until Directory.Exists(Path.Combine(d.FullName, "tests"))
-            d = d.Parent
-        Loop
-        Return Path.Combine(d.Parent.FullName, "shared", "samples", name)
-    End Function
-
     ''' <summary>
     ''' Loads the sample as Enter Data does, with the lap table Beamstory keeps beside the
     ''' program, and gives a fresh Beamstory.
@@ -25,7 +17,7 @@ Public Class BeamTests
         Next
         Dim p As filepath1 = [structure].My.MyProject.Forms.filepath1
         p.combo_etabsversion.SelectedIndex = 0
-        Assert.True(p.load_project(sample("model.e2k"), sample("model_frame.txt"), ""))
+        Assert.True(p.load_project(RepoFile("../shared/samples/model.e2k"), RepoFile("../shared/samples/model_frame.txt"), ""))
         File.WriteAllLines(Path.Combine([structure].My.MyProject.Application.Info.DirectoryPath, "overlapbeam.bravovia.ir"),
                            {"1,6,40,45,", "2,8,45,60,", "3,10,60,70,", "4,12,65,85,", "5,14,80,105,", "6,16,90,120,", "7,18,100,130,", "8,20,110,145,", "9,22,160,200,"})
         [structure].My.MyProject.Forms.Beamstory = Nothing

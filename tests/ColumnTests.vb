@@ -7,15 +7,6 @@ Imports System.Text.RegularExpressions
 Public Class ColumnTests
     Private Shared ReadOnly Forms As [structure].My.MyProject.MyForms = [structure].My.MyProject.Forms
 
-    ''' <summary>../shared/samples beside the repository (or beside a folder above it).</summary>
-    Private Shared Function SampleDir() As String
-        Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until Directory.Exists(Path.Combine(dir, "shared", "samples"))
-            dir = Path.GetDirectoryName(dir.TrimEnd(Path.DirectorySeparatorChar))
-        Loop
-        Return Path.Combine(dir, "shared", "samples")
-    End Function
-
     Private Shared Sub LoadSample()
         [structure].My.MyProject.Forms.mainform.kamya = True
         For i = 1 To 20
@@ -23,7 +14,7 @@ Public Class ColumnTests
                 ColumnLine(i, j) = ""
             Next
         Next
-        For Each line In File.ReadAllLines(Path.Combine(SampleDir, "expected_arrays.txt"))
+        For Each line In File.ReadAllLines(RepoFile("../shared/samples/expected_arrays.txt"))
             Dim m As Match = Regex.Match(line, "^Story_withref (\d+): (\S+) h=(\S+) elev=(\S+)")
             If m.Success Then
                 For f = 1 To 3
@@ -103,7 +94,7 @@ Public Class ColumnTests
     Public Sub RebarChoiceGivesTheBarsOfDesignColumns()
         LoadSample()
         ' The dialog lists the model's rebar definitions; 25 mm bars are chosen for the DESIGN columns.
-        Dim model = File.ReadAllLines(Path.Combine(SampleDir, "model.e2k"))
+        Dim model = File.ReadAllLines(RepoFile("../shared/samples/model.e2k"))
         model.CopyTo(E2kL, 0)
         Ne2k = model.Length - 1
         Forms.rebar.Show()

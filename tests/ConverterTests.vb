@@ -1,7 +1,7 @@
 Imports [structure].My.MyProject
 
 Public Class ConverterTests
-    Private Shared ReadOnly Samples As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../shared/samples")
+    Private Shared ReadOnly Samples As String = RepoFile("../shared/samples")
     Private Shared ReadOnly Work As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "converter_tests")).FullName
 
     ''' <summary>Runs a step that ends with a message box, closes the box as the user would, and

@@ -4,14 +4,6 @@
 ''' repository root. The tests start behind the licence check by setting kamya themselves.
 ''' </summary>
 Public Class EnterDataTests
-    Private Shared Function repo_file(ByVal name As String) As String
-        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until Directory.Exists(Path.Combine(d.FullName, "tests"))
-            d = d.Parent
-        Loop
-        Return Path.GetFullPath(Path.Combine(d.FullName, name))
-    End Function
-
     Private Shared Sub load(ByVal version As Integer, ByVal e2k As String, ByVal frame As String)
         [structure].My.MyProject.Forms.mainform.kamya = True
         Dim f As filepath1 = [structure].My.MyProject.Forms.filepath1
@@ -22,7 +14,7 @@ Public Class EnterDataTests
             Array.Clear(t, 0, t.Length)
         Next
         f.combo_etabsversion.SelectedIndex = version
-        Assert.True(f.load_project(repo_file(e2k), repo_file(frame), ""))
+        Assert.True(f.load_project(RepoFile(e2k), RepoFile(frame), ""))
         Assert.Contains("Number of floors:2", f.ListLog.Items.Cast(Of String))
         Assert.Equal(3, _Data.nStory)
         Assert.Equal("600", _Data.Story_name_withref(1, 3))
@@ -70,8 +62,8 @@ Public Class EnterDataTests
     Public Sub MissingDesignFileIsLoggedAndNothingLoads()
         Dim f As filepath1 = [structure].My.MyProject.Forms.filepath1
         _Data.Ne2k = 0
-        Assert.False(f.load_project(repo_file("../shared/samples/model.e2k"), repo_file("tests/data/no_such_frame.txt"), ""))
-        Assert.Equal("File not found: " & repo_file("tests/data/no_such_frame.txt"), f.ListLog.Items(f.ListLog.Items.Count - 1))
+        Assert.False(f.load_project(RepoFile("../shared/samples/model.e2k"), RepoFile("tests/data/no_such_frame.txt"), ""))
+        Assert.Equal("File not found: " & RepoFile("tests/data/no_such_frame.txt"), f.ListLog.Items(f.ListLog.Items.Count - 1))
         Assert.Equal(0, _Data.Ne2k)
     End Sub
 End Class

@@ -5,14 +5,6 @@
 ''' frame design text.
 ''' </summary>
 Public Class WallTests
-    Friend Shared Function Data(ByVal name As String) As String
-        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until Directory.Exists(Path.Combine(d.FullName, "tests", "data"))
-            d = d.Parent
-        Loop
-        Return Path.Combine(d.FullName, "tests", "data", name)
-    End Function
-
     ''' <summary>
     ''' Loads the sample project as Enter Data does, from copies whose lines edit may change. A new
     ''' project starts in a new process, so the tables the loaders fill are emptied first.
@@ -25,7 +17,7 @@ Public Class WallTests
         Dim copies = Path.Combine(Path.GetTempPath(), "walls_project")
         Directory.CreateDirectory(copies)
         For Each name In {"walls.e2k", "walls_frame.txt", "walls_pier.txt"}
-            File.WriteAllLines(Path.Combine(copies, name), File.ReadAllLines(Data(name)).Select(If(edit, Function(l) l)))
+            File.WriteAllLines(Path.Combine(copies, name), File.ReadAllLines(RepoFile("tests/data/" & name)).Select(If(edit, Function(l) l)))
         Next
         Dim p As filepath1 = [structure].My.MyProject.Forms.filepath1
         p.combo_etabsversion.SelectedIndex = 0
