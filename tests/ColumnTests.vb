@@ -104,6 +104,16 @@ Public Class ColumnTests
         DrawColumn1()
         ' 25 cm² of 25 mm bars: 6 bars rounded up to 8.
         Assert.Contains("8%%C25", Texts)
+        ' With 18 mm bars the bar list has one 18 mm row, with its length.
+        Forms.ColOption.chk_list_bars.Checked = True
+        Forms.rebar.Show()
+        Forms.rebar.Li4.Items.Clear()
+        Forms.rebar.Li4.Items.Add("1.8")
+        Forms.rebar.Button4.PerformClick()
+        DrawColumn1()
+        Dim list = Drawn.OnLayer("ECD_col_Listofer").FindAll(Function(e) e.Kind = "Text").ConvertAll(Function(e) e.Text)
+        Assert.Single(list.FindAll(Function(t) t = "18"))
+        Assert.NotEqual("0", list(list.IndexOf("18") + 1))
         Forms.ColOption.Close()
     End Sub
 End Class

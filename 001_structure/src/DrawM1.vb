@@ -262,7 +262,7 @@ ert:
     Private Sub Sum_Li_col_calc()
         N_sum_Li_col = 0
         Dim i, i2 As Integer
-        Dim h1 As Single
+        Dim h1 As Double
         For i = 1 To nCol
             Application.DoEvents()
             h1 = Val(Listofer_Col(i, 26))
@@ -312,7 +312,7 @@ ert2:
             End If
 ert3:
         Next
-        Dim Div As Single
+        Dim Div As Double
         Dim Div2 As Single
         Dim Div3 As Single
         ' For each distinct value, columns 2 and 3 of every Sum_Li_col_help row with the same key
