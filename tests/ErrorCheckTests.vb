@@ -32,6 +32,8 @@ Public Class ErrorCheckTests
                                   ' column count; C2 on STORY2 is missing from the design text.
                                   If l.Contains("STORY1     C2") And l.Contains(" 300 ") Then Return "        STORY1     C2     C50X50       300   Reinforcing required exceeds maximum allowed"
                                   If l.Contains("STORY2     C2") Then Return ""
+                                  ' No pier section.
+                                  If l.StartsWith("$ PIER/SPANDREL") Or l.Contains("PIERNAME") Then Return ""
                                   ' A combination name longer than 7 characters, on its two lines.
                                   Return l.Replace("DCON1", "DCONCRETE1")
                               End Function)

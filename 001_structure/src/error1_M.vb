@@ -732,8 +732,8 @@ TableEndFound:
         Dim Itm As Integer
 
         ' The combination list is read from the model export (E2kL), where a section opens with a
-        ' line starting with "$". i1F is set only when "$ LOAD COMBINATIONS" is found; otherwise
-        ' it keeps its earlier value.
+        ' line starting with "$". Without a "$ LOAD COMBINATIONS" line the section is read as empty.
+        i1F = Ne2k : i2E = Ne2k + 1
         For Iitem = 0 To Ne2k
             Line1 = Split(E2kL(Iitem), " ")
             Itm = 0
@@ -812,6 +812,7 @@ CombosEndFound:
         Citem = 0
         ' Same reading for the "$ PIER/SPANDREL NAMES" section. E2kw is reused without clearing,
         ' so this pass overwrites only the cells it writes.
+        i1F = Ne2k : i2E = Ne2k + 1
         For Iitem = 0 To Ne2k
             Line1 = Split(E2kL(Iitem), " ")
             Itm = 0
