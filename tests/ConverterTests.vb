@@ -67,7 +67,10 @@ Public Class ConverterTests
         File.WriteAllLines(Path.Combine(Work, "frame100.txt"), {title, "  STORY2  C1  C50X50  0  25.000  DCON2  0.042  DCON2"})
         File.WriteAllLines(Path.Combine(Work, "frame25.txt"), {title, "  STORY2  C1  C50X50  0  31.500  DCON5  0.030  DCON5"})
         Dim m = MergeForm(Path.Combine(Work, "frame100.txt"), Path.Combine(Work, "frame25.txt"), Work)
-        Assert.Equal(1, CloseMessages(Sub() m.Button4.PerformClick()))
+        ' A second merge in the same sitting writes the same file.
+        For run = 1 To 2
+            Assert.Equal(1, CloseMessages(Sub() m.Button4.PerformClick()))
+        Next
         m.Close()
 
         Dim merged = File.ReadAllLines(Path.Combine(Work, "ECD-merge_frame100.txt"))

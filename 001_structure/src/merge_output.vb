@@ -123,6 +123,8 @@ Public Class merge_output
     End Sub
 
     Private Sub read_text()
+        ' Each merge starts from empty lines and words.
+        ReDim file1_line(99999), file2_line(99999), file1_word(99999, 99), file2_word(99999, 99), filesave_line(99999)
         Try
             Dim path As String
             Dim sLine, w As String
