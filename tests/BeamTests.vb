@@ -104,6 +104,12 @@ Public Class BeamTests
         Assert.Equal(2, lists.AsEnumerable.Count(Function(t) t = "B4"))
         ' A beam 500 cm between column centres is 4.5 m between the column faces.
         Assert.Equal("4.5", _Data.Listofer_Beam(1, 8) / 100 & "")
+        ' One storey drawn: the concrete list holds its four beams and no blank or 0 rows.
+        f = OpenBeamstory()
+        lists = Texts(PressDraw(f, True, Sub() f.combo_target_story_beam.Text = "STORY2"), "ECD_Beam_Listofer")
+        Assert.Equal(4, lists.AsEnumerable.Count(Function(t) t = "STORY2"))
+        Assert.DoesNotContain("0", lists)
+        Assert.DoesNotContain("", lists)
     End Sub
 
     <Fact>

@@ -191,6 +191,8 @@ Partial Public Class Beamstory
 
         For irow As Integer = 0 To DG1.RowCount - 1
             Application.DoEvents()
+            ' Only the lines drawn are listed.
+            If Not beam_plan.dg1_row_drawn(irow) Then Continue For
             ' The row header carries the story name that beams are matched against.
             cbnumi = DG1.Rows(irow).HeaderCell.Value
 
