@@ -1,6 +1,7 @@
 Public Class SlabTests
     ' The sample model per storey: columns at the corners of 500 x 400 cm, four 40 x 50 beams
-    ' along the edges and a 15 cm floor; storeys are listed from the top, then BASE.
+    ' along the edges and two floor areas, x 0-250 at 12 cm and x 250-500 at 18 cm; storeys are
+    ' listed from the top, then BASE.
     Private Sub LoadModel(stories As Integer)
         Dim edges(,) As Integer = {{0, 0, 500, 0}, {500, 0, 500, 400}, {0, 400, 500, 400}, {0, 0, 0, 400}}
         _Data.nStory_withref = stories + 1
@@ -23,9 +24,24 @@ Public Class SlabTests
                 _Data.ColumnLine(_Data.nCol, 7) = edges(e, 0)
                 _Data.ColumnLine(_Data.nCol, 8) = edges(e, 1)
             Next
-            _Data.nFloor += 1
-            _Data.Floor(_Data.nFloor, 2) = story
-            _Data.Floor(_Data.nFloor, 8) = "15"
+            For Each f As Integer() In {New Integer() {0, 12}, New Integer() {250, 18}}
+                AddArea(story, "SLAB1", f(0), 0, f(0) + 250, 400)
+                _Data.Floor(_Data.nFloor, 8) = f(1)
+            Next
+        Next
+    End Sub
+
+    ' A floor row with its rectangular outline, as floor_m_load_data leaves it.
+    Private Sub AddArea(story As String, prop As String, x1 As Double, y1 As Double, x2 As Double, y2 As Double)
+        _Data.nFloor += 1
+        Dim r As Integer = _Data.nFloor
+        _Data.Floor(r, 2) = story
+        _Data.Floor(r, 3) = prop
+        _Data.Floor(r, 8) = ""
+        _Data.Floor(r, 21) = "4"
+        Dim xy() As Double = {x1, y1, x2, y1, x2, y2, x1, y2}
+        For c As Integer = 0 To 7
+            _Data.Floor(r, 22 + c) = xy(c)
         Next
     End Sub
 
@@ -53,9 +69,19 @@ Public Class SlabTests
         Return d.OnLayer(layer).Where(Function(e) e.Kind = "Text").Select(Function(e) e.Text).ToList()
     End Function
 
+    ' Coordinates as text, to two decimals, to compare shapes.
+    Private Function Shape(ParamArray xy() As Double) As String
+        Return String.Join(" ", xy.Select(Function(v) Math.Round(v, 2).ToString()))
+    End Function
+
+    Private Function Shape(e As CadEntity) As String
+        Return Shape(e.Points.SelectMany(Function(p) {CDbl(p.X), CDbl(p.Y)}).ToArray())
+    End Function
+
     <Fact>
     Public Sub OkDrawsPlanBarsAndSectionsFromStripDesign()
         LoadModel(2)
+        AddArea("STORY2", "OPENING", 50, 50, 150, 150)
         ' The default cuts: A at y = 320 from x = -50 to 550, B at x = 400 from y = -50 to 450.
         ' The mesh (14 mm at 200) gives 5 x 1.539 = 7.70 cm2 on the 100 cm strip, so 10 cm2 top
         ' needs 2.30 cm2 more (2T16) and 12 cm2 bottom 4.30 cm2 (3T16).
@@ -74,11 +100,44 @@ Public Class SlabTests
         Assert.Equal(1, sec.FindAll(Function(t) t = "Bot.:3T16").Count)
         Assert.Equal(1, sec.FindAll(Function(t) t = "Top:2T16").Count)
         Assert.Equal(2, d.OnLayer("ECD_slab").Where(Function(e) e.Kind = "Circle").Count)
-        ' Slab bands 15 cm thick (0.15 once scaled), and the cut's spans between the edge beams.
-        Dim band As CadEntity = d.OnLayer("ECD_slab_slab").First()
-        Assert.Equal(0.15, band.Points(0).Y - band.Points(2).Y, 3)
+        ' Section A of STORY2 crosses both floor areas: a 12 cm band over the first and an 18 cm
+        ' band from its end over the second (0.12 and 0.18 once scaled), under one top.
+        Dim slabs As List(Of CadEntity) = d.OnLayer("ECD_slab_slab")
+        Dim b12 As CadEntity = slabs.First(Function(e) Math.Abs(e.Points(0).Y - e.Points(2).Y - 0.12) < 0.001)
+        Dim b18 As CadEntity = slabs.First(Function(e) Math.Abs(e.Points(0).Y - e.Points(2).Y - 0.18) < 0.001)
+        Assert.Equal(2.5, b12.Points(1).X - b12.Points(0).X, 3)
+        Assert.Equal(b12.Points(1).X, b18.Points(0).X, 3)
+        Assert.Equal(b12.Points(0).Y, b18.Points(0).Y, 3)
+        ' The thickest floor's thickness, and the cut's spans between the edge beams.
         Dim dims As List(Of String) = d.OnLayer("ECD_slab_dimension").Select(Function(e) e.Text).ToList()
-        Assert.Equal({"15", "50", "500", "50"}, dims.Take(4).ToArray())
+        Assert.Equal({"18", "50", "500", "50"}, dims.Take(4).ToArray())
+
+        ' The plans, row r at x = -26 (r + 1) m (the form's frame width 21 and gap 5): the
+        ' outlines of the storey's floor areas, the opening hatched on STORY2, and on every plan
+        ' the cuts A (y = 3.2 from x = -0.5 to 5.5) and B (x = 4 from y = -0.5 to 4.5), each
+        ' lettered a quarter metre beyond both ends.
+        Dim outlines As List(Of String) = slabs.Select(Function(e) Shape(e)).ToList()
+        Dim cuts As List(Of CadEntity) = d.OnLayer("ECD_slab_sectionline")
+        Dim lines As List(Of String) = cuts.Where(Function(e) e.Kind = "Line").Select(Function(e) Shape(e)).ToList()
+        Dim letters As List(Of String) = cuts.Where(Function(e) e.Kind = "Text").Select(Function(e) e.Text & " " & Shape(e)).ToList()
+        For r As Integer = 0 To 2
+            Dim x As Double = -26 * (r + 1)
+            If r < 2 Then
+                Assert.Contains(Shape(x, 0, x + 2.5, 0, x + 2.5, 4, x, 4), outlines)
+                Assert.Contains(Shape(x + 2.5, 0, x + 5, 0, x + 5, 4, x + 2.5, 4), outlines)
+            End If
+            Assert.Contains(Shape(x - 0.5, 3.2, x + 5.5, 3.2), lines)
+            Assert.Contains(Shape(x + 4, -0.5, x + 4, 4.5), lines)
+            Assert.Contains("A " & Shape(x - 0.75, 3.2), letters)
+            Assert.Contains("A " & Shape(x + 5.75, 3.2), letters)
+            Assert.Contains("B " & Shape(x + 4, -0.75), letters)
+            Assert.Contains("B " & Shape(x + 4, 4.75), letters)
+        Next
+        Assert.Equal(6, lines.Count)
+        Dim hatch As CadEntity = d.OnLayer("ECD_slab_openinghatch").Single()
+        Assert.Equal("Hatch", hatch.Kind)
+        Assert.Equal(Shape(-25.5, 0.5, -24.5, 0.5, -24.5, 1.5, -25.5, 1.5), Shape(hatch.Paths(0)))
+        Assert.Contains(Shape(hatch.Paths(0)), outlines)
     End Sub
 
     <Fact>

@@ -477,7 +477,8 @@ Module slab_draw
     ''' <summary>
     ''' Draws one storey's slab sections on the sheet at (x0_slab, Y0_slab): section A along A1-A2
     ''' in the upper part and section B along B1-B2 below it, both laid flat from the x of A1 so
-    ''' that section A lines up with the plan. The slab is as thick as the storey's thickest floor.
+    ''' that section A lines up with the plan. Each floor area is drawn at its own thickness; the
+    ''' beams, the bottom additional bars and the thickness dimension go by the thickest floor.
     ''' </summary>
     Private Sub Draw_section_slab(x0_slab As Double, Y0_slab As Double, StoryName As String, dis_bartop As Double, f_dbartop As Double, dis_barbot As Double, f_dbarbot As Double)
         Dim t As Double = 0
@@ -489,7 +490,7 @@ Module slab_draw
     End Sub
 
     ''' <summary>
-    ''' One section along the cut C1-C2, its slab top at y0 and its start at x0: the slab band,
+    ''' One section along the cut C1-C2, its slab top at y0 and its start at x0: the slab bands,
     ''' the storey's beams the cut crosses, the top and bottom mesh with their labels, the
     ''' additional bars and the dimensions. An additional bar whose strip crosses the cut shows as
     ''' a dot; one whose strip runs along the cut, within half the strip's width, as a line.
@@ -504,13 +505,40 @@ Module slab_draw
         ' Distances along the cut where the dimension chain ticks: both ends and each beam.
         Dim stations As New List(Of Double) From {0, L}
 
-        CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_slab")
-        CadClearVertices()
-        CadAddVertex(x0, y0, 0)
-        CadAddVertex(x0 + L, y0, 0)
-        CadAddVertex(x0 + L, yb, 0)
-        CadAddVertex(x0, yb, 0)
-        N1 = CadAddPolyline(Cad1.hDwg, 0, 1)
+        ' Each floor area of the storey over its stretches of the cut, at its own thickness with
+        ' its top and bottom mesh: the cut is split where it crosses the area's sides, and a piece
+        ' whose middle lies inside the area is slab.
+        For i As Integer = 1 To _Data.nFloor
+            If _Data.Floor(i, 2).ToUpper <> StoryName Or _Data.Floor(i, 3) = "OPENING" Or Val(_Data.Floor(i, 21)) < 3 Then Continue For
+            Dim n As Integer = Val(_Data.Floor(i, 21))
+            Dim tf As Double = Val(_Data.Floor(i, 8))
+            Dim pts(n - 1) As PointF
+            Dim cuts As New List(Of Double) From {0, L}
+            For k As Integer = 0 To n - 1
+                pts(k) = New PointF(Val(_Data.Floor(i, 22 + 2 * k)), Val(_Data.Floor(i, 23 + 2 * k)))
+            Next
+            For k As Integer = 0 To n - 1
+                Dim Q1 As Point = Point.Round(pts(k))
+                Dim Q2 As Point = Point.Round(pts((k + 1) Mod n))
+                If tow_line_segment_intersection(C1, C2, Q1, Q2, "is") = "True" Then cuts.Add(tow_line_segment_intersection(C1, C2, Q1, Q2, "La"))
+            Next
+            cuts.Sort()
+            For k As Integer = 0 To cuts.Count - 2
+                Dim sm As Double = (cuts(k) + cuts(k + 1)) / 2
+                If cuts(k + 1) > cuts(k) AndAlso Safe_draw.PointInPolygon(pts, C1.X + (C2.X - C1.X) * sm / L, C1.Y + (C2.Y - C1.Y) * sm / L) Then
+                    CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_slab")
+                    CadClearVertices()
+                    CadAddVertex(x0 + cuts(k), y0, 0)
+                    CadAddVertex(x0 + cuts(k + 1), y0, 0)
+                    CadAddVertex(x0 + cuts(k + 1), y0 - tf, 0)
+                    CadAddVertex(x0 + cuts(k), y0 - tf, 0)
+                    N1 = CadAddPolyline(Cad1.hDwg, 0, 1)
+                    CadSetCurLayerByName(Cad1.hDwg, "ECD_slab")
+                    N1 = CadAddLine(Cad1.hDwg, x0 + cuts(k), y0 - cover, 0, x0 + cuts(k + 1), y0 - cover, 0)
+                    N1 = CadAddLine(Cad1.hDwg, x0 + cuts(k), y0 - tf + cover, 0, x0 + cuts(k + 1), y0 - tf + cover, 0)
+                End If
+            Next
+        Next
 
         For i As Integer = 1 To _Data.nBeam
             If _Data.BeamLine(i, 2).ToUpper = StoryName Then
@@ -533,9 +561,6 @@ Module slab_draw
             End If
         Next
 
-        CadSetCurLayerByName(Cad1.hDwg, "ECD_slab")
-        N1 = CadAddLine(Cad1.hDwg, x0, y0 - cover, 0, x0 + L, y0 - cover, 0)
-        N1 = CadAddLine(Cad1.hDwg, x0, yb + cover, 0, x0 + L, yb + cover, 0)
         CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_text")
         N1 = CadAddText2(Cad1.hDwg, "Section " & SectionName & "-" & SectionName & " : " & StoryName, x0, y0 + 60, 0, 0, 25, 0.8, 0, 0)
         N1 = CadAddText2(Cad1.hDwg, "%%C" & f_dbartop * 10 & "@" & dis_bartop & "cm c/c (Top)", x0, y0 + 35, 0, 0, 10, 0.8, 0, 0)
@@ -826,12 +851,42 @@ Module slab_draw
 
     ''' <summary>
     ''' The framing plan of every storey of slab.DG_story under its slab plan: row k at x0 less
-    ''' (k + 1) frame widths and gaps, as draw_slab places the plans, at y0.
+    ''' (k + 1) frame widths and gaps, as draw_slab places the plans, at y0. On each: the outlines
+    ''' of the storey's floor areas, its openings hatched as the foundation plan hatches them, and
+    ''' the cuts A1-A2 and B1-B2 of the sections, each lettered beyond both ends.
     ''' </summary>
     Sub DrawAx1_tirrizi_slab(x0 As Double, y0 As Double)
         DrawM1.stories1()
         For i As Integer = 0 To slab.DG_story.RowCount - 1
-            DrawM1.draw_story_plan(slab.DG_story.Rows(i).HeaderCell.Value.ToString, x0 - (i + 1) * (S_Wkadr + disbetweenboarde), y0)
+            Dim xp As Double = x0 - (i + 1) * (S_Wkadr + disbetweenboarde)
+            Dim story As String = slab.DG_story.Rows(i).HeaderCell.Value.ToString
+            DrawM1.draw_story_plan(story, xp, y0)
+            ' Vertex k of a floor area is in columns 20+2k (x) and 21+2k (y).
+            For j As Integer = 1 To _Data.nFloor
+                If _Data.Floor(j, 2).ToUpper <> story.ToUpper Then Continue For
+                CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_slab")
+                CadClearVertices()
+                For k As Integer = 1 To Val(_Data.Floor(j, 21))
+                    CadAddVertex(xp + Val(_Data.Floor(j, 20 + 2 * k)), y0 + Val(_Data.Floor(j, 21 + 2 * k)), 0)
+                Next
+                Dim hEnt As Integer = CadAddPolyline(Cad1.hDwg, 0, 1)
+                If _Data.Floor(j, 3) = "OPENING" Then
+                    CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_openinghatch")
+                    CadAddHatchPath(Cad1.hDwg, hEnt)
+                    hEnt = CadAddHatch(Cad1.hDwg, My.Application.Info.DirectoryPath & "\hatches.pat", "ANSI31", 10, 0)
+                End If
+            Next
+            CadSetCurLayerByName(Cad1.hDwg, "ECD_slab_sectionline")
+            For Each name As String In {"A", "B"}
+                Dim C1 As Point = If(name = "A", A1, B1)
+                Dim C2 As Point = If(name = "A", A2, B2)
+                ' One text height (25) along the cut beyond each end.
+                Dim dx As Double = 25 * (C2.X - C1.X) / length_line(C1, C2)
+                Dim dy As Double = 25 * (C2.Y - C1.Y) / length_line(C1, C2)
+                CadAddLine(Cad1.hDwg, xp + C1.X, y0 + C1.Y, 0, xp + C2.X, y0 + C2.Y, 0)
+                CadAddText2(Cad1.hDwg, name, xp + C1.X - dx, y0 + C1.Y - dy, 0, 4, 25, 0.8, 0, 0)
+                CadAddText2(Cad1.hDwg, name, xp + C2.X + dx, y0 + C2.Y + dy, 0, 4, 25, 0.8, 0, 0)
+            Next
         Next
     End Sub
 
