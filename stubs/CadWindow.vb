@@ -12,14 +12,14 @@ Public Class CadWindow
         BackColor = Color.Black
     End Sub
 
-    ''' <summary>Fits the drawing's extents to the window.</summary>
+    ''' <summary>Fits the drawing's extents, at least one unit each way, to the window.</summary>
     Public Sub ZoomExtents()
         Dim pts = Drawing.Entities.SelectMany(Function(e) e.Points).ToList()
         If pts.Count = 0 Then Return
         Dim minX = pts.Min(Function(p) p.X), maxX = pts.Max(Function(p) p.X)
         Dim minY = pts.Min(Function(p) p.Y), maxY = pts.Max(Function(p) p.Y)
-        fitScale = Math.Min((Math.Max(Width, 1) - 20) / Math.Max(maxX - minX, 0.001F), (Math.Max(Height, 1) - 20) / Math.Max(maxY - minY, 0.001F))
-        fitOrigin = New PointF(minX, maxY)
+        fitScale = Math.Min((Math.Max(Width, 1) - 20) / Math.Max(maxX - minX, 1.0F), (Math.Max(Height, 1) - 20) / Math.Max(maxY - minY, 1.0F))
+        fitOrigin = New PointF(minX, Math.Max(maxY, minY + 1))
         Invalidate()
     End Sub
 
