@@ -177,7 +177,7 @@ Partial Public Class Beamstory
             Dim myC As New ImageComboBox.ImageComboBoxItem
             ' Each pass adds two consecutive sizes that share one image index, so the 14 sizes use
             ' only 7 images.
-            myC.ImageIndex = comcoltx / 2
+            myC.ImageIndex = comcoltx \ 2
             myC.Text = " " & comcoltx * 10
 
             comcolt.Items.Add(myC)
@@ -185,7 +185,7 @@ Partial Public Class Beamstory
 
             Dim myC1 As New ImageComboBox.ImageComboBoxItem
 
-            myC1.ImageIndex = comcoltx / 2
+            myC1.ImageIndex = comcoltx \ 2
             myC1.Text = " " & (comcoltx + 1) * 10
 
             comcolt.Items.Add(myC1)
@@ -205,13 +205,13 @@ Partial Public Class Beamstory
         For combarltx = 1 To 14 Step 2
             Dim myC As New ImageComboBox.ImageComboBoxItem
 
-            myC.ImageIndex = combarltx / 2
+            myC.ImageIndex = combarltx \ 2
             myC.Text = " " & combarltx * 10
             Combarlt.Items.Add(myC)
 
 
             Dim myC1 As New ImageComboBox.ImageComboBoxItem
-            myC1.ImageIndex = combarltx / 2
+            myC1.ImageIndex = combarltx \ 2
             myC1.Text = " " & (combarltx + 1) * 10
             Combarlt.Items.Add(myC1)
 
@@ -225,13 +225,13 @@ Partial Public Class Beamstory
         For combardtx = 1 To 14 Step 2
             Dim myC As New ImageComboBox.ImageComboBoxItem
 
-            myC.ImageIndex = combardtx / 2
+            myC.ImageIndex = combardtx \ 2
             myC.Text = " " & combardtx * 10
             combardt.Items.Add(myC)
 
 
             Dim myC1 As New ImageComboBox.ImageComboBoxItem
-            myC1.ImageIndex = combardtx / 2
+            myC1.ImageIndex = combardtx \ 2
             myC1.Text = " " & (combardtx + 1) * 10
             combardt.Items.Add(myC1)
 
