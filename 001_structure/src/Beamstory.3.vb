@@ -569,7 +569,7 @@ Partial Public Class Beamstory
                                 If angle3 < -45 Then angle3 = Math.Abs(angle3)
                                 If angle4 < -45 Then angle4 = Math.Abs(angle4)
 
-                                If x2 = x3 And y2 = y3 And (angle3 <= angle4 + 40 And angle3 >= angle4 - 40) Then
+                                If x2 = x3 And y2 = y3 And (angle3 <= angle4 + 40 And angle3 >= angle4 - 40) And Not SpanInChain(z, y, r1) Then
                                     y = y + 1
                                     st = _Data.BeamLine(r1, 1)
 
@@ -701,5 +701,16 @@ Partial Public Class Beamstory
 
     End Sub
 
+
+    ''' <summary>
+    ''' True when beam index idx is already stored in rows 2 to y of the chain.
+    ''' </summary>
+    Private Function SpanInChain(z(,) As String, y As Integer, idx As Integer) As Boolean
+        Dim k As Integer
+        For k = 2 To y
+            If z(k, 1) = CStr(idx) Then Return True
+        Next
+        Return False
+    End Function
 
 End Class
