@@ -39,8 +39,8 @@ Partial Public Class Beamstory
         newstyleID = CadApi.CadAddTStyle(Cad1.hDwg, "style_list", "italic.vcf")
         a = CadApi.CadSetCurTStyleByName(Cad1.hDwg, "style_list")
         a = CadApi.CadAddText2(Cad1.hDwg, "Concrete Volume(Beams)", X0, Y0, 0, 3, 9, 0.8, 0, 0)
-        a = CadApi.CadAddText2(Cad1.hDwg, "Easy Concrete Detaling (ECD)", X0, Y0 - 12, 0, 3, 6, 0.8, 0, 0)
         CadApi.CadEntityPutColor(a, R0)
+        a = CadApi.CadAddText2(Cad1.hDwg, "Easy Concrete Detaling (ECD)", X0, Y0 - 12, 0, 3, 6, 0.8, 0, 0)
         CadApi.CadEntityPutColor(a, R0)
        
         ' Row counter. The header goes in row 1, and each beam increments it before drawing.
@@ -194,7 +194,7 @@ Partial Public Class Beamstory
             ' Only the lines drawn are listed.
             If Not beam_plan.dg1_row_drawn(irow) Then Continue For
             ' The row header carries the story name that beams are matched against.
-            cbnumi = DG1.Rows(irow).HeaderCell.Value
+            cbnumi = Convert.ToString(DG1.Rows(irow).HeaderCell.Value)
 
             ISB2 = 0
             ' Column 0 holds the row's ID, so beam names are read from column 1 on.
@@ -285,7 +285,7 @@ Partial Public Class Beamstory
 
                 ' Sizes are stored in centimeters and shown in meters: 30 becomes 0.3.
                 pans = Val(_Data.Listofer_Beam(panel_beam, 9)) / 100
-                pans = Round(Val(pans), 2)
+                pans = Round(CDbl(pans), 2)
                 a = CadApi.CadAddLine(Cad1.hDwg, HL, Y0 - 10 - 10 * sizenumi_beam, 0, _
                                 HL, Y0 - 20 - 10 * sizenumi_beam, 0)
                 a = CadApi.CadAddLine(Cad1.hDwg, HL, Y0 - 10 - 10 * sizenumi_beam, 0, _
@@ -304,7 +304,7 @@ Partial Public Class Beamstory
                 HW = X0 + 190
 
                 pans = Val(_Data.Listofer_Beam(panel_beam, 10)) / 100
-                pans = Round(Val(pans), 2)
+                pans = Round(CDbl(pans), 2)
                 a = CadApi.CadAddLine(Cad1.hDwg, HL, Y0 - 10 - 10 * sizenumi_beam, 0, _
                                   HL, Y0 - 20 - 10 * sizenumi_beam, 0)
                 a = CadApi.CadAddLine(Cad1.hDwg, HL, Y0 - 10 - 10 * sizenumi_beam, 0, _
@@ -324,7 +324,7 @@ Partial Public Class Beamstory
                 HW = X0 + 220
 
                 pans = Val(_Data.Listofer_Beam(panel_beam, 8)) / 100
-                pans = Round(Val(pans), 2)
+                pans = Round(CDbl(pans), 2)
                 a = CadApi.CadAddLine(Cad1.hDwg, HL, Y0 - 10 - 10 * sizenumi_beam, 0, _
                                   HL, Y0 - 20 - 10 * sizenumi_beam, 0)
                 a = CadApi.CadAddLine(Cad1.hDwg, HL, Y0 - 10 - 10 * sizenumi_beam, 0, _
@@ -347,7 +347,7 @@ Partial Public Class Beamstory
                 pans = (Val(_Data.Listofer_Beam(panel_beam, 8)) / 100) * _
                     (Val(_Data.Listofer_Beam(panel_beam, 9)) / 100) * _
                      (Val(_Data.Listofer_Beam(panel_beam, 10)) / 100)
-                pans = Round(Val(pans), 3)
+                pans = Round(CDbl(pans), 3)
 
                 a = CadApi.CadAddLine(Cad1.hDwg, HL, Y0 - 10 - 10 * sizenumi_beam, 0, _
                                 HL, Y0 - 20 - 10 * sizenumi_beam, 0)
@@ -361,7 +361,7 @@ Partial Public Class Beamstory
                 CadApi.CadEntityPutColor(a, R0)
                 ' Sums the value already rounded to 3 places, so the total matches the printed
                 ' figures.
-                X1 = X1 + Val(pans)
+                X1 = X1 + CDbl(pans)
 
             Next T_panel
         Next irow
@@ -415,7 +415,7 @@ Partial Public Class Beamstory
                 For isb = 1 To 999
                     ' A match jumps past the append, so each value is stored once. The search
                     ' covers slots 1 to 999.
-                    If Val(Sum_Li_beam(isb, 1)) = kl Then GoTo line1 : Exit For
+                    If CSng(Val(Sum_Li_beam(isb, 1))) = kl Then GoTo line1 : Exit For
                 Next
                 N_sum_Li_beam = N_sum_Li_beam + 1
                 Sum_Li_beam(N_sum_Li_beam, 1) = Kl
@@ -429,7 +429,7 @@ line1:
             kl = Val(_Data.Listofer_Beam(i, 12))
             If kl <> 0 Then
                 For isb = 1 To 999
-                    If Val(Sum_Li_beam(isb, 1)) = kl Then GoTo line2 : Exit For
+                    If CSng(Val(Sum_Li_beam(isb, 1))) = kl Then GoTo line2 : Exit For
                 Next
                 N_sum_Li_beam = N_sum_Li_beam + 1
                 Sum_Li_beam(N_sum_Li_beam, 1) = Kl
@@ -442,7 +442,7 @@ line2:
             kl = Val(_Data.Listofer_Beam(i, 14))
             If kl <> 0 Then
                 For isb = 1 To 999
-                    If Val(Sum_Li_beam(isb, 1)) = kl Then GoTo line3 : Exit For
+                    If CSng(Val(Sum_Li_beam(isb, 1))) = kl Then GoTo line3 : Exit For
                 Next
                 N_sum_Li_beam = N_sum_Li_beam + 1
                 Sum_Li_beam(N_sum_Li_beam, 1) = Kl
@@ -455,7 +455,7 @@ line3:
             kl = Val(_Data.Listofer_Beam(i, 20))
             If kl <> 0 Then
                 For isb = 1 To 999
-                    If Val(Sum_Li_beam(isb, 1)) = kl Then GoTo line4 : Exit For
+                    If CSng(Val(Sum_Li_beam(isb, 1))) = kl Then GoTo line4 : Exit For
                 Next
                 N_sum_Li_beam = N_sum_Li_beam + 1
                 Sum_Li_beam(N_sum_Li_beam, 1) = Kl
@@ -472,7 +472,7 @@ line4:
             Kl = Sum_Li_beam(j, 1)
             total = 0 : total_help = 0
             For isb = 1 To N_sum_Li_beam_help
-                If Val(Sum_Li_beam_help(isb, 1)) = Kl Then
+                If CSng(Val(Sum_Li_beam_help(isb, 1))) = Kl Then
                     total = total + Val(Sum_Li_beam_help(isb, 2))
                     total_help = total_help + Val(Sum_Li_beam_help(isb, 3))
                 End If
