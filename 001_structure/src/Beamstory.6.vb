@@ -204,11 +204,10 @@ Partial Public Class Beamstory
             ' The overlap grid goes to its own file and has its own error handling, so a failure
             ' there does not stop or undo the main settings file.
             Me.overlap_save()
+            MsgBox("داده ها با موفقیت ذخیره شدند", MsgBoxStyle.Information)
 
         Catch x As Exception
             MsgBox(Err.Description)
-        Finally
-            MsgBox("داده ها با موفقیت ذخیره شدند", MsgBoxStyle.Information)
         End Try
     End Sub
     ''' <summary>
@@ -278,10 +277,11 @@ Partial Public Class Beamstory
         Dim col As Integer
         Dim cell As Integer
         Dim row As Integer
+        Dim objReader As System.IO.StreamReader = Nothing
         Try
             Dim dirpath As String = My.Application.Info.DirectoryPath
             Dim filang As String = dirpath & "\" & "addbars.bravovia.ir"
-            Dim objReader As New System.IO.StreamReader(filang)
+            objReader = New System.IO.StreamReader(filang)
 
             Dim line As String
             Dim chars As String
@@ -289,6 +289,7 @@ Partial Public Class Beamstory
             Dim help() As String
 
             line = objReader.ReadLine()
+            Me.nTaghviati_user_beam = 0
             Do Until line Is Nothing
 
                 row = row + 1
@@ -316,11 +317,12 @@ Partial Public Class Beamstory
             Loop
             objReader.Close()
             ' The count ends as the index of the last filled row. Three lines fill rows 0 to 2 and
-            ' leave it at 2. An empty file skips the loop, so the previous count just drops by
-            ' one. Rows past the new count are never cleared, so entries from an earlier, longer
-            ' file remain.
+            ' leave it at 2. An empty file skips the loop and leaves it at -1. Rows past the new
+            ' count are never cleared, so entries from an earlier, longer file remain.
             Me.nTaghviati_user_beam = Me.nTaghviati_user_beam - 1
         Catch x As Exception
+        Finally
+            If objReader IsNot Nothing Then objReader.Close()
         End Try
     End Sub
     Public Sub New()
