@@ -344,10 +344,9 @@ Partial Public Class Beamstory
 
     Private Sub ButtonX6_Click(sender As Object, e As EventArgs) Handles ButtonX6.Click
         Try
-            ' The name is passed to the shell as it stands, so it resolves against the current
-            ' working directory and the search path, not the program folder. A failure is only
-            ' shown as a message.
-            System.Diagnostics.Process.Start("Borders")
+            ' This opens the Borders folder beside the program, the one the border list is read
+            ' from. A failure is only shown as a message.
+            System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\Borders")
 
         Catch x As Exception
             MsgBox(Err.Description)

@@ -440,9 +440,8 @@ Partial Public Class ColOption
 
     Private Sub ButtonX5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX5.Click
         Try
-            ' The folder name is relative, so it resolves against the current working directory,
-            ' not the program folder used by the save.
-            Process.Start("Borders")
+            ' The folder is looked up in the program folder, the same folder used by the save.
+            Process.Start(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Borders"))
         Catch ex As Exception
             MsgBox(Err.Description)
         End Try
