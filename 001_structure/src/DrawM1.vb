@@ -483,6 +483,8 @@ ert3:
                         ' Example: one column of D 50 cm and H 300 cm gives 0.7854 × 0.25 × 3 =
                         ' 0.589 m^3.
                         text1 = Math.Round(Val(Listofer_Col(i, 3)) * ((((Val(Listofer_Col(i, 4)) / 100) ^ 2) * 0.7853981633974483) * (Val(Listofer_Col(i, 6)) / 100)), 3)
+                    Else
+                        text1 = 0
                     End If
 
                     Rst = CadApi.CadAddLine(Cad1.hDwg, x1, Y0 - 10 - 10 * i2, 0, x1, Y0 - 20 - 10 * i2, 0)
