@@ -1715,6 +1715,7 @@ Module Lineassignm1
             Rx1 = BeamLine(I, 7) : Ry1 = BeamLine(I, 8) : Rx2 = BeamLine(I, 9) : Ry2 = BeamLine(I, 10)
             x = BeamLine(I, 5) : y = BeamLine(I, 6) : L5 = BeamLine(I, 11) : L6 = BeamLine(I, 12) : L8 = BeamLine(I, 13) : l9 = BeamLine(I, 14)
             C1inv = BeamLine(I, 24) : C2inv = BeamLine(I, 25) : C3inv = BeamLine(I, 28) : C4inv = BeamLine(I, 29)
+            Kc1inv = BeamLine(I, 31) : Kc2inv = BeamLine(I, 30)
             LnA = BeamLine(I, 33) : LnB = BeamLine(I, 34) : LnBinv = BeamLine(I, 35) : LnAinv = BeamLine(I, 36)
             group2 = BeamLine(I, 37) : group2inv = BeamLine(I, 38) : group1 = BeamLine(I, 39) : group1inv = BeamLine(I, 40)
             K1 = BeamLine(I, 41) : K1inv = BeamLine(I, 42) : K2 = BeamLine(I, 43) : K2inv = BeamLine(I, 44)
@@ -1736,7 +1737,7 @@ Module Lineassignm1
 
                 BeamLine(I, 7) = Rx2 : BeamLine(I, 8) = Ry2 : BeamLine(I, 9) = Rx1 : BeamLine(I, 10) = Ry1
                 BeamLine(I, 5) = y : BeamLine(I, 6) = x : BeamLine(I, 11) = L8 : BeamLine(I, 12) = l9 : BeamLine(I, 13) = L5 : BeamLine(I, 14) = L6
-                BeamLine(I, 24) = C3inv : BeamLine(I, 25) = C4inv : BeamLine(I, 28) = C1inv : BeamLine(I, 29) = C2inv
+                BeamLine(I, 24) = C3inv : BeamLine(I, 25) = C4inv : BeamLine(I, 28) = C1inv : BeamLine(I, 29) = C2inv : BeamLine(I, 30) = Kc1inv : BeamLine(I, 31) = Kc2inv
                 BeamLine(I, 33) = LnBinv : BeamLine(I, 34) = LnAinv : BeamLine(I, 35) = LnA : BeamLine(I, 36) = LnB
                 BeamLine(I, 37) = group1 : BeamLine(I, 38) = group1inv : BeamLine(I, 39) = group2 : BeamLine(I, 40) = group2inv
                 BeamLine(I, 41) = K2 : BeamLine(I, 42) = K2inv : BeamLine(I, 43) = K1 : BeamLine(I, 44) = K1inv
