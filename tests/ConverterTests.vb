@@ -51,6 +51,19 @@ Public Class ConverterTests
         Assert.Equal({"B9", "STORY1", "B40X50", "500", "9.5", "3.6"}, {1, 2, 3, 21, 24, 25}.Select(Function(k) BeamLine(1, k)))
     End Sub
 
+    <Fact>
+    Public Sub AModelWithoutBeamSectionsWritesNoBeamSection()
+        Dim s2k = File.ReadAllLines(Path.Combine(Samples, "frame.s2k")).Where(Function(l) Not l.Contains("CONCRETE BEAM") And Not l.Contains("TopCover=")).ToArray()
+        Array.Clear(S2kL, 0, S2kL.Length)
+        s2k.CopyTo(S2kL, 0)
+        Ns2k = s2k.Length
+        Forms.sap_to_etabs.txtsavepath.Text = Work
+        sap_s2k_to_e2k()
+        Dim sections = File.ReadAllLines(Path.Combine(Work, "ECD_temp.e2k")).Where(Function(l) l.Contains("CONCRETESECTION"))
+        Assert.Single(sections)
+        Assert.Contains("TYPE  ""COLUMN""", sections(0))
+    End Sub
+
     ''' <summary>Opens merge_output with the three paths as its Select buttons leave them.</summary>
     Private Shared Function MergeForm(ByVal file1 As String, ByVal file2 As String, ByVal folder As String) As merge_output
         Dim m = Forms.merge_output

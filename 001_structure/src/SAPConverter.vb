@@ -519,6 +519,7 @@ TableEnd:
         Next
         Dim objReader As New System.IO.StreamReader(filename_to_save)
         Dim objWriter As New System.IO.StreamWriter(itab)
+        Try
         Dim aLine As String
         aLine = objReader.ReadLine()
         Do Until aLine Is Nothing
@@ -551,8 +552,10 @@ TableEnd:
                 End If
             Next
         Next
+        Finally
         objWriter.Close()
         objReader.Close()
+        End Try
         Kill(filename_to_save)
         Rename(itab, filename_to_save)
     End Sub
@@ -562,6 +565,9 @@ TableEnd:
     ''' no $ heading, so its lines belong to the block opened by the column step just before.
     ''' </summary>
     Private Sub frame_section_Concrete_beam()
+        ' Without a BEAM table these leave every range below empty.
+        i1F = Ns2k
+        i2E = Ns2k
         Dim filename_to_save As String = sap_to_etabs.txtsavepath.Text & "\ECD_temp.e2k"
         Dim itab As String = sap_to_etabs.txtsavepath.Text & "\$ECD_temp.e2k"
         Dim filename As String = sap_to_etabs.txtsavepath.Text & "\ECD_temp.txt"
