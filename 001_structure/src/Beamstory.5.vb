@@ -858,7 +858,7 @@ err_handel:
             CadEntityPutColor(hEnt, 50)
         Else
             Try
-                hEnt = CadAddBlockFile(Cad1.hDwg, "Borders/" & combokadrcol.Text)
+                hEnt = CadAddBlockFile(Cad1.hDwg, My.Application.Info.DirectoryPath & "\Borders\" & combokadrcol.Text)
                 CadBlockPutName(hEnt, "ECD_" & combokadrcol.Text)
                 CadAddInsBlock(Cad1.hDwg, 1, x, 0, 0, 1, 0)
             Catch ex As Exception

@@ -1323,7 +1323,7 @@ ert3:
         If ColOption.combokadrcol.Text = "" Or ColOption.combokadrcol.Text = "Default" Then
             CadAddRect(Cad1.hDwg, x + w / 2, y + h / 2, 0, w, h, 0)
         Else
-            CadBlockPutName(CadAddBlockFile(Cad1.hDwg, "Borders/" & ColOption.combokadrcol.Text), "ECD_" & ColOption.combokadrcol.Text)
+            CadBlockPutName(CadAddBlockFile(Cad1.hDwg, My.Application.Info.DirectoryPath & "\Borders\" & ColOption.combokadrcol.Text), "ECD_" & ColOption.combokadrcol.Text)
             CadAddInsBlock(Cad1.hDwg, 1, x, y, 0, 1, 0)
         End If
     End Sub

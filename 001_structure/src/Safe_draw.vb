@@ -394,9 +394,9 @@ Partial Module Safe_draw
                 Call CadEntityPutColor(hEnt, 30)
             Next
             For n As Integer = 0 To f_nbarbot - 1
-                ' The bottom bars also start at x_sec(12), the top-bar start, and take the bottom
+                ' The bottom bars start at x_sec(9), the bottom-bar start, and take the bottom
                 ' spacing.
-                hEnt = CadAddCircle(Cad1.hDwg, n * X_spacing_bot + x_sec(12), y_sec(9), 0, f_dbarbot * 0.5)
+                hEnt = CadAddCircle(Cad1.hDwg, n * X_spacing_bot + x_sec(9), y_sec(9), 0, f_dbarbot * 0.5)
                 Call CadEntityPutColor(hEnt, 30)
                 Call CadAddHatchPath(Cad1.hDwg, hEnt)
                 hEnt = CadAddHatch(Cad1.hDwg, My.Application.Info.DirectoryPath & "\hatches.pat", "Solid", 1, 0)
@@ -702,7 +702,7 @@ Partial Module Safe_draw
             Try
                 Call CadSetCurLayer(Cad1.hDwg, CadGetLayerByName(Cad1.hDwg, "0"))
 
-                hEnt = CadAddBlockFile(Cad1.hDwg, "Borders/" & safe_frmsafe.combokadrcol.Text)
+                hEnt = CadAddBlockFile(Cad1.hDwg, My.Application.Info.DirectoryPath & "\Borders\" & safe_frmsafe.combokadrcol.Text)
                 Call CadBlockPutName(hEnt, "ECD_" & safe_frmsafe.combokadrcol.Text)
                 Call CadAddInsBlock(Cad1.hDwg, 1, -450 + x0_safe, -300 + y0_safe - 50, 0, 1, 0)
             Catch ex As Exception
@@ -802,16 +802,16 @@ Partial Module Safe_draw
         Dim x2_e As Double
         Dim y1_e As Double
         Dim y2_e As Double
-        Dim Radius As Single
-        Dim x_start As Single
-        Dim y_start As Single
-        Dim a As Single
-        Dim Xcenter As Single
-        Dim Ycenter As Single
-        Dim A1 As Single
-        Dim B As Single
-        Dim C As Single
-        Dim Delta As Single
+        Dim Radius As Double
+        Dim x_start As Double
+        Dim y_start As Double
+        Dim a As Double
+        Dim Xcenter As Double
+        Dim Ycenter As Double
+        Dim A1 As Double
+        Dim B As Double
+        Dim C As Double
+        Dim Delta As Double
 
         ' When either extent is 10 or less, the slope path is skipped and the axis-aligned cases
         ' below set the points.
@@ -823,8 +823,8 @@ Partial Module Safe_draw
             Radius = Distance
             x_start = x1
             y_start = y1
-            ' The work variables are Single, so the results carry Single precision even though the
-            ' inputs are Double.
+            ' The work variables are Double, so the results keep the precision of the Double
+            ' inputs.
             a = (y2 - y1) / (x2 - x1)
 
             'محاسبه شیب عمود بر خط
