@@ -167,9 +167,9 @@ Public Class slab
 
     Private Sub ButtonX6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX6.Click
         Try
-            ' The relative path "Borders" is resolved against the current working directory, which
-            ' is not necessarily the executable folder used in Load.
-            System.Diagnostics.Process.Start("Borders")
+            ' The Borders folder beside the executable is opened, the same folder that Load
+            ' reads.
+            System.Diagnostics.Process.Start(IO.Path.GetDirectoryName(Application.ExecutablePath) + "\Borders")
         Catch ex As Exception
             MsgBox(Err.Description)
         End Try
