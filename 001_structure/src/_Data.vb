@@ -124,6 +124,7 @@ FoundSectionEnd:
         Dim T(999) As String
         Dim Text As Object = ""
         Dim maxword As Integer = 0
+        i1F = Ntxt
         For i = 0 To Ntxt
             Text = Split(TxtL(i), " ")
             Dim wordCount As Integer = 0
@@ -135,7 +136,6 @@ FoundSectionEnd:
             Next
             If T(1) = "ETABS" Then
 
-                i1F = i
                 Text = Split(TxtL(i + 2), " ")
                 wordCount = 0
                 For Each Word In Text
@@ -147,11 +147,13 @@ FoundSectionEnd:
                 ' An ETABS line starts the table only when the line two below has these single
                 ' letters at these word positions. Other ETABS lines are passed over.
                 If T(1) = "C" And T(2) = "O" And T(3) = "N" And T(9) = "C" And T(10) = "O" And T(11) = "L" And T(15) = "C" And T(16) = "H" And T(17) = "E" And T(20) = "O" And T(21) = "U" And T(22) = "T" Then
+                    i1F = i
                     Exit For
                 End If
             End If
         Next
 
+        i2E = Ntxt + 1
         For i = i1F + 1 To Ntxt
             Text = Split(TxtL(i), " ")
             For Each Word In Text
