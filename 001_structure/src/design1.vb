@@ -78,9 +78,10 @@ Module design1
             Dim tabname As String
             Dim ReadeDown As Boolean
 
-            ' Every line whose first word is "ETABS" moves i1F. The loop stops at the first one
-            ' whose title line, two lines below, has the expected single letters at fixed word
-            ' positions. If none matches, i1F is left at the last "ETABS" line.
+            ' i1F takes the first line whose first word is "ETABS" and whose title line, two lines
+            ' below, has the expected single letters at fixed word positions. If none matches, i1F
+            ' is Ntxt and no rows are read.
+            i1F = Ntxt
             For J1 = 0 To Ntxt
                 ' DoEvents keeps the form and the log responsive during the long scans.
                 DoEvents()
@@ -95,7 +96,6 @@ Module design1
                 Next
 
                 If TxtArr1(1) = "ETABS" Then
-                    i1F = J1
                     ' The title is read from two lines below the marker, so the marker must not be
                     ' among the last two lines of TxtL.
                     Nexplode = Strings.Split(TxtL(J1 + 2), " ")
@@ -108,13 +108,15 @@ Module design1
                     Next
 
                     If TxtArr1(1) = "C" And TxtArr1(2) = "O" And TxtArr1(3) = "N" And TxtArr1(9) = "C" And TxtArr1(10) = "O" And TxtArr1(11) = "L" And TxtArr1(15) = "D" And TxtArr1(16) = "E" And TxtArr1(17) = "S" And TxtArr1(21) = "O" And TxtArr1(22) = "U" And TxtArr1(23) = "T" Then
+                        i1F = J1
                         Exit For
                     End If
                 End If
             Next
 
             ' The section ends at the next line holding an "ETABS" word anywhere on it. If none is
-            ' found, i2E keeps whatever an earlier step left in it.
+            ' found, it runs to the end of the text.
+            i2E = Ntxt + 1
             For J1 = i1F + 1 To Ntxt
                 DoEvents()
                 Nexplode = Strings.Split(TxtL(J1), " ")
@@ -282,6 +284,7 @@ pg8:
         Dim tabname As String
         Dim ReadeDown As Boolean
 
+        i1F = Ntxt
         For J1 = 0 To Ntxt
             DoEvents()
             Nexplode = Strings.Split(TxtL(J1), " ")
@@ -295,7 +298,6 @@ pg8:
             Next
 
             If TxtArr1(1) = "ETABS" Then
-                i1F = J1
                 Nexplode = Strings.Split(TxtL(J1 + 2), " ")
                 Words = 0
                 For Each str In Nexplode
@@ -306,11 +308,13 @@ pg8:
                 Next
 
                 If TxtArr1(1) = "C" And TxtArr1(2) = "O" And TxtArr1(3) = "N" And TxtArr1(9) = "C" And TxtArr1(10) = "O" And TxtArr1(11) = "L" And TxtArr1(15) = "C" And TxtArr1(16) = "H" And TxtArr1(17) = "E" And TxtArr1(20) = "O" And TxtArr1(21) = "U" And TxtArr1(22) = "T" Then
+                    i1F = J1
                     Exit For
                 End If
             End If
         Next
 
+        i2E = Ntxt + 1
         For J1 = i1F + 1 To Ntxt
             DoEvents()
             Nexplode = Strings.Split(TxtL(J1), " ")
@@ -518,6 +522,7 @@ pg8:
 
         Dim JhDesign As Single
 
+        i1F = Ntxt
         For J1 = 0 To Ntxt
             DoEvents()
             Nexplode = Strings.Split(TxtL(J1), " ")
@@ -531,7 +536,6 @@ pg8:
             Next
 
             If TxtArr1(1) = "ETABS" Then
-                i1F = J1
                 Nexplode = Strings.Split(TxtL(J1 + 2), " ")
                 Words = 0
                 For Each str In Nexplode
@@ -551,12 +555,14 @@ pg8:
                         End If
                     Next
                     If TxtArr1(1) = "FLEXURAL" Then
+                        i1F = J1
                         Exit For
                     End If
                 End If
             End If
         Next
 
+        i2E = Ntxt + 1
         For J1 = i1F + 1 To Ntxt
             DoEvents()
             Nexplode = Strings.Split(TxtL(J1), " ")
@@ -770,6 +776,7 @@ nd45:
         Dim M11 As Single
         Dim M12 As Single
 
+        i1F = Ntxt
         For J1 = 0 To Ntxt
             DoEvents()
             Nexplode = Strings.Split(TxtL(J1), " ")
@@ -783,7 +790,6 @@ nd45:
             Next
 
             If TxtArr1(1) = "ETABS" Then
-                i1F = J1
                 Nexplode = Strings.Split(TxtL(J1 + 2), " ")
                 Words = 0
                 For Each str In Nexplode
@@ -803,21 +809,28 @@ nd45:
                         End If
                     Next
                     If TxtArr1(1) = "TORSION" Then
+                        i1F = J1
                         Exit For
                     End If
                 End If
             End If
         Next
 
-        ' i2E is set on every line, so it ends at Ntxt and every row to the end of the text is
-        ' parsed. Only rows whose first two words match a beam are used below.
+        ' The section ends at the next line holding an "ETABS" word anywhere on it. If none is
+        ' found, every row to the end of the text is parsed. Only rows whose first two words
+        ' match a beam are used below.
+        i2E = Ntxt + 1
         For J1 = i1F + 1 To Ntxt
             DoEvents()
             Nexplode = Strings.Split(TxtL(J1), " ")
             For Each str In Nexplode
-                i2E = J1
+                If str = "ETABS" Then
+                    i2E = J1
+                    GoTo endsearch
+                End If
             Next
         Next
+endsearch:
 
         For J1 = i1F + 2 To i2E - 1
             DoEvents()
