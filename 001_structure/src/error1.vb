@@ -23,7 +23,7 @@ Public Class error1
         GroupBox1.Height = DG1.Height + 20
         ' The Error column takes the width left after three fixed 80-px columns and 2 px; a 400-px
         ' grid gives 158.
-        DG1.Columns(3).Width = DG1.Width - 80 - 80 - 80 - 2
+        DG1.Columns(3).Width = Math.Max(DG1.Columns(3).MinimumWidth, DG1.Width - 80 - 80 - 80 - 2)
     End Sub
 
     Private Sub error1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
