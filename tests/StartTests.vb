@@ -8,8 +8,6 @@ Public Class StartTests
         dialog.R_F.Checked = True
         dialog.Button1.PerformClick()
         Assert.Equal("1", _Data.Language)
-        ' la_read reads the file from the working folder, which the program starts in.
-        Environment.CurrentDirectory = MyProject.Application.Info.DirectoryPath
         _Data.Language = ""
         la_read()
         Assert.Equal(1, Val(_Data.Language))

@@ -4,11 +4,11 @@ Module language_m
         Dim path As String
         Dim Line As String
         Dim sr As StreamReader
-        If File.Exists("Language.la") = True Then
+        If File.Exists(My.Application.Info.DirectoryPath & "\Language.la") = True Then
 
         Else
 
-            Dim path2 As String = "Language.la"
+            Dim path2 As String = My.Application.Info.DirectoryPath & "\Language.la"
             Dim sw As StreamWriter = New StreamWriter(path2)
             ' Any code other than 0 or 1 makes the dialog below ask for a language.
             sw.Write("13")
@@ -17,7 +17,7 @@ Module language_m
 
         End If
 
-        path = "Language.la"
+        path = My.Application.Info.DirectoryPath & "\Language.la"
         sr = New StreamReader(path)
         Line = sr.ReadToEnd
         Language = Line

@@ -565,10 +565,9 @@ L1:
 
         ToolStripMenuItem7.Checked = True
         ToolStripMenuItem8.Checked = False
-        ' The relative name resolves against the current working directory, which is not
-        ' necessarily the program folder. StreamWriter replaces the file with "0" and a line
-        ' break. If the write fails, the check marks have already changed.
-        Dim lines = "Language.la"
+        ' The file lies in the program folder, where la_read looks. StreamWriter replaces the
+        ' file with "0" and a line break. If the write fails, the check marks have already changed.
+        Dim lines = My.Application.Info.DirectoryPath & "\Language.la"
         Dim oWrite As IO.StreamWriter = New IO.StreamWriter(lines)
         oWrite.Write("0")
         oWrite.WriteLine()
@@ -592,7 +591,7 @@ L1:
         ToolStripMenuItem7.Checked = False
         ToolStripMenuItem8.Checked = True
         ' This is the same file and write as for English, with "1".
-        Dim lines = "Language.la"
+        Dim lines = My.Application.Info.DirectoryPath & "\Language.la"
         Dim oWrite As IO.StreamWriter = New IO.StreamWriter(lines)
         oWrite.Write("1")
         oWrite.WriteLine()
