@@ -26,7 +26,7 @@ Module offset
             P_tempOut(i).X = 0
             P_In_offset(i).X = 0
             P_out(i).Y = 0
-            P_In_offset(i).X = 0
+            P_In_offset(i).Y = 0
             P_out(i).Y = 0
             P_tempIn(i).Y = 0
             P_tempOut(i).Y = 0
@@ -83,8 +83,8 @@ Module offset
         ' area_2 is the signed shoelace area of the original outline P_M_offset, not of P_tempOut.
         ' Both results are rounded to Integer here. A smaller In area selects P_tempIn; otherwise
         ' P_tempOut is used.
-        area_tempIn = area_1(n_vertex_offset)
-        area_tempOut = area_2(n_vertex_offset)
+        area_tempIn = Math.Abs(area_1(n_vertex_offset))
+        area_tempOut = Math.Abs(area_2(n_vertex_offset))
         If area_tempIn < area_tempOut Then
             For i = 1 To n_vertex_offset
                 P_In_offset(i) = P_tempIn(i)
