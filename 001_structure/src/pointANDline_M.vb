@@ -22,9 +22,8 @@ Module pointANDline_M
         If A_start.X = A_end.X Then
             slope_A = 1523
         Else
-            ' The slope is rounded to one decimal before it is compared, so slopes 0.24 and 0.21
-            ' both become 0.2 and count as parallel.
-            slope_A = Math.Round((A_end.Y - A_start.Y) / (A_end.X - A_start.X), 1)
+            ' The slope is compared unrounded, so only equal slopes count as parallel.
+            slope_A = (A_end.Y - A_start.Y) / (A_end.X - A_start.X)
         End If
 
 
@@ -33,7 +32,7 @@ Module pointANDline_M
         If B_start.X = B_end.X Then
             slope_B = 1523
         Else
-            slope_B = Math.Round((B_end.Y - B_start.Y) / (B_end.X - B_start.X), 1)
+            slope_B = (B_end.Y - B_start.Y) / (B_end.X - B_start.X)
         End If
 
 
