@@ -29,6 +29,15 @@ Public Class PunchTests
     End Sub
 
     <Fact>
+    Public Sub ANarrowColumnTakesItsLongOverShortSide()
+        ' a = 100, b = 400: k1 = 1 + 2/4 = 1.5 governs, Vc = 1.5*0.2*0.6*5 = 0.9 MPa; b0 = 2200,
+        ' Vu = 525000/660000 = 0.795 MPa.
+        Dim r() As String = Calculate({"100", "400", "330", "30", "300", "100", "0", "25"})
+        Assert.Contains("Vc = (K * (0.2 * phi * (√fc)))=0.9 MPa", r(1))
+        Assert.Equal("0.884", r(0))
+    End Sub
+
+    <Fact>
     Public Sub HeavyLoadFailsTheCheck()
         ' d = 220, b0 = 2480, Pu = 1200, Vu = 2.199 MPa against Vc = 1.2 MPa.
         Dim r() As String = Calculate({"400", "400", "250", "30", "600", "300", "0", "25"})

@@ -61,7 +61,7 @@ Public Class punch
         Pu = Math.Max(Pu_1, Pu_2)
 
         ' Example: a=b=400 gives k1=3, so the limit of 2 governs.
-        Dim k1 As Single = 1 + 2 / (a / b)
+        Dim k1 As Single = 1 + 2 / (Math.Max(a, b) / Math.Min(a, b))
         Dim k2 As Single = 1 + alfa * (d / b0)
         Dim k3 As Single = 2
         ' K starts above any candidate, so the three checks keep the smallest of k1, k2 and 2. K
