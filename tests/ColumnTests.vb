@@ -104,6 +104,13 @@ Public Class ColumnTests
         DrawColumn1()
         ' 25 cm² of 25 mm bars: 6 bars rounded up to 8.
         Assert.Contains("8%%C25", Texts)
+        ' Of 20, 28 and 32 mm, 8 bars of 20 need the least steel, 25.1 cm² against 49.3 and 32.2.
+        Forms.rebar.Show()
+        Forms.rebar.Li4.Items.Clear()
+        Forms.rebar.Li4.Items.AddRange({"2", "2.8", "3.2"})
+        Forms.rebar.Button4.PerformClick()
+        DrawColumn1()
+        Assert.Contains("8%%C20", Texts)
         ' With 18 mm bars the bar list has one 18 mm row, with its length.
         Forms.ColOption.chk_list_bars.Checked = True
         Forms.rebar.Show()

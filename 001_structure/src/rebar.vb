@@ -124,11 +124,10 @@ aa:     MsgBox(Err.Description)
                     Loop
                     If as1 = 0 Then : as3 = as2 : MIN = Asw
                     End If
-                    as5 = as1
-                    as1 = as2 * avp
+                    as5 = as2 * avp
                     ' A diameter replaces the current choice when its total area is not above that
-                    ' of the diameter checked just before it. The first diameter is always taken.
-                    If as1 <= as5 Then : as3 = as2 : MIN = Asw
+                    ' of the current choice. The first diameter is always taken.
+                    If as1 = 0 Or as5 <= as1 Then : as3 = as2 : MIN = Asw : as1 = as5
                     End If
                 Next BB1
                 ' Stores a quarter of the bar count plus one, so 4 bars give 2 and 8 bars give 3.
