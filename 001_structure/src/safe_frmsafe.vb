@@ -223,7 +223,7 @@ Public Class safe_frmsafe
 
             Dim filename As String = My.Application.Info.DirectoryPath & "\safeaddbars.bravovia.ir"
 
-            Dim sr As New IO.StreamReader(filename)
+            Using sr As New IO.StreamReader(filename)
             Dim s As String
             Dim sarr() As String
             Dim i As Integer
@@ -231,6 +231,7 @@ Public Class safe_frmsafe
             Dim stxt As String
             s = sr.ReadLine
             Dim n As Integer
+            nTaghviati_user_safe = 0
             Do While Not s Is Nothing
                 n = n + 1
                 ' Each line is one row; the first comma field is skipped, and the next five fill
@@ -256,6 +257,7 @@ Public Class safe_frmsafe
             Loop
 
             sr.Close()
+            End Using
             ' The count ends one below the number of lines read, e.g. 3 lines gives 2, the index
             ' of the last filled row; an empty file gives -1. If the file is missing or a row
             ' overflows, the empty Catch leaves the count wherever it reached.
@@ -367,23 +369,21 @@ Public Class safe_frmsafe
             myWriter.Write(txt_faselekadr.Text)
             myWriter.WriteLine()
             myWriter.Close()
-
-        Catch ex As Exception
-            MsgBox(Err.Description)
-        Finally
             If Val(Language) = 0 Then
                 MsgBox("Data saved succsessfully", 64)
             ElseIf Val(Language) = 1 Then
                 MsgBox("داده ها با موفقیت ذخیره شدند", 64)
             End If
+
+        Catch ex As Exception
+            MsgBox(Err.Description)
         End Try
     End Sub
 
     Private Sub ButtonX7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX7.Click
         Try
-            ' The relative name resolves against the current working directory, while Load reads
-            ' the Borders folder beside the executable.
-            Process.Start("Borders")
+            ' This opens the Borders folder beside the executable, the same folder Load reads.
+            Process.Start(System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\Borders")
         Catch ex As Exception
             MsgBox(Err.Description)
         End Try
