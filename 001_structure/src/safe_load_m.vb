@@ -1,8 +1,8 @@
 Imports System.Data.OleDb
 ''' <summary>
 ''' Loads one exported slab model into module-level arrays. State persists between loads: arrays are
-''' never cleared, and each count is set only while rows are read. A table with no rows therefore
-''' leaves the previous count and data in place.
+''' never cleared, and each count except the point-load count is set only while rows are read. A
+''' table with no rows therefore leaves the previous count and data in place.
 ''' </summary>
 Module safe_load_m
 
@@ -175,6 +175,7 @@ Module safe_load_m
 
         Catch ex As Exception
             MsgBox(Err.Description)
+            con.Close()
         End Try
 
     End Sub
@@ -265,6 +266,7 @@ Module safe_load_m
             '-------------------
         Catch ex As Exception
             MsgBox(Err.Description)
+            con.Close()
         End Try
     End Sub
 
@@ -369,6 +371,7 @@ Module safe_load_m
 
 
             End While
+            S_nLoadAssignPoint = index_1
             con.Close()
         End If
 
