@@ -99,10 +99,11 @@ Error_load:
             Next
             taghviati_stream.Close()
             ' This reloads the saved file into Beamstory so the new table takes effect. The dialog
-            ' closes even when saving fails.
+            ' closes only when saving succeeded.
             Beamstory.Load_taghviati_beam_from_file()
         Catch ex As Exception
             MsgBox(Err.Description)
+            Exit Sub
         Finally
         End Try
         Me.Close()
