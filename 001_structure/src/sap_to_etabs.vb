@@ -41,6 +41,7 @@ Public Class sap_to_etabs
 
         Exit Sub
 L0:
+        If reader IsNot Nothing Then reader.Close()
         MsgBox(Err.Description)
     End Sub
 
