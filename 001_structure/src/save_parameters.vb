@@ -140,7 +140,7 @@ Module save_parameters
             Dim count As Integer = 0
             ' A missing or locked file throws here. The catch then reports it, and the form keeps
             ' whatever values it already had.
-            Dim fBot As New System.IO.StreamReader(beamBot)
+            Using fBot As New System.IO.StreamReader(beamBot)
             b = fBot.ReadLine()
             ' ReadLine returns Nothing only at the end of the file. An empty line comes back as ""
             ' and is still counted.
@@ -327,7 +327,7 @@ Module save_parameters
                 End With
                 b = fBot.ReadLine()
             Loop
-            fBot.Close()
+            End Using
         Catch ex As Exception
             ' Any failure ends up here: a missing file, a bad conversion, or a rejected value.
             ' Err.Description shows the exception's message.
@@ -442,7 +442,7 @@ Module save_parameters
         Try
             Dim colBot As String = Path & "\column.bravovia.ir"
             Dim count As Integer = 0
-            Dim fBot As New System.IO.StreamReader(colBot)
+            Using fBot As New System.IO.StreamReader(colBot)
             b = fBot.ReadLine()
             Do While Not b Is Nothing
                 count = count + 1
@@ -597,7 +597,7 @@ Module save_parameters
                 End With
                 b = fBot.ReadLine()
             Loop
-            fBot.Close()
+            End Using
         Catch ex As Exception
             ' Same handling as the beam load. Controls after the failing line keep their earlier
             ' values.
@@ -641,7 +641,7 @@ Module save_parameters
         Try
             Dim wallBot As String = Path & "\wall.bravovia.ir"
             Dim count As Integer = 0
-            Dim fBot As New System.IO.StreamReader(wallBot)
+            Using fBot As New System.IO.StreamReader(wallBot)
             b = fBot.ReadLine()
             Do While Not b Is Nothing
                 count = count + 1
@@ -694,7 +694,7 @@ Module save_parameters
                 End With
                 b = fBot.ReadLine()
             Loop
-            fBot.Close()
+            End Using
         Catch ex As Exception
             MsgBox(Err.Description)
         End Try
@@ -742,7 +742,7 @@ Module save_parameters
 
             Dim stairBot As String = Path & "\stair.bravovia.ir"
             Dim count As Integer = 0
-            Dim fBot As New System.IO.StreamReader(stairBot)
+            Using fBot As New System.IO.StreamReader(stairBot)
             bb = fBot.ReadLine()
             Do While Not bb Is Nothing
                 count = count + 1
@@ -797,7 +797,7 @@ Module save_parameters
                 End With
                 bb = fBot.ReadLine()
             Loop
-            fBot.Close()
+            End Using
         Catch ex As Exception
             MsgBox(Err.Description)
         End Try
@@ -812,7 +812,7 @@ Module save_parameters
 
             Dim safeBot As String = Path & "\safe.bravovia.ir"
             Dim count As Integer = 0
-            Dim fBot As New System.IO.StreamReader(safeBot)
+            Using fBot As New System.IO.StreamReader(safeBot)
             b = fBot.ReadLine()
             Do While Not b Is Nothing
                 count = count + 1
@@ -866,7 +866,7 @@ Module save_parameters
                 End With
                 b = fBot.ReadLine()
             Loop
-            fBot.Close()
+            End Using
         Catch ex As Exception
             ' Reports the first failure. Later lines are not applied.
             MsgBox(Err.Description)
