@@ -70,7 +70,7 @@ Module tie_beam
         x1_s = center_point.X
         y1_s = center_point.Y
         ''الف. معادله دايره با مركز نقطه شروع
-        If line_teta = 90 Or line_teta = 270 Or line_teta = 450 Or line_teta = 630 Or line_teta = 810 Then
+        If Math.Abs(line_teta) = 90 Or Math.Abs(line_teta) = 270 Or Math.Abs(line_teta) = 450 Or Math.Abs(line_teta) = 630 Or Math.Abs(line_teta) = 810 Then
             ' Both points are stored in DrawM1 whatever output_Type is. Any type other than "P1"
             ' or "P2" returns 0.
             DrawM1.x1_s_intersection = x1_s
