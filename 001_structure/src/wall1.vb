@@ -179,11 +179,11 @@ Public Class wall1
         ' Seven passes add two items each, 14 in all, showing weights 10, 20, … 140.
         For i = 1 To 14 Step 2
             Dim Item2 As New ImageComboBox.ImageComboBoxItem
-            Item2.ImageIndex = i / 2
+            Item2.ImageIndex = i \ 2
             Item2.Text = " " & (i) * 10
             comcolt.Items.Add(Item2)
             Dim Item3 As New ImageComboBox.ImageComboBoxItem
-            Item3.ImageIndex = i / 2
+            Item3.ImageIndex = i \ 2
             Item3.Text = " " & (i + 1) * 10
             comcolt.Items.Add(Item3)
         Next i
@@ -200,11 +200,11 @@ Public Class wall1
 
         For i = 1 To 14 Step 2
             Dim Item2 As New ImageComboBox.ImageComboBoxItem
-            Item2.ImageIndex = i / 2
+            Item2.ImageIndex = i \ 2
             Item2.Text = " " & (i) * 10
             combarlt.Items.Add(Item2)
             Dim Item3 As New ImageComboBox.ImageComboBoxItem
-            Item3.ImageIndex = i / 2
+            Item3.ImageIndex = i \ 2
             Item3.Text = " " & (i + 1) * 10
             combarlt.Items.Add(Item3)
         Next i
@@ -220,11 +220,11 @@ Public Class wall1
 
         For i = 1 To 14 Step 2
             Dim Item2 As New ImageComboBox.ImageComboBoxItem
-            Item2.ImageIndex = i / 2
+            Item2.ImageIndex = i \ 2
             Item2.Text = " " & (i) * 10
             combardt.Items.Add(Item2)
             Dim Item3 As New ImageComboBox.ImageComboBoxItem
-            Item3.ImageIndex = i / 2
+            Item3.ImageIndex = i \ 2
             Item3.Text = " " & (i + 1) * 10
             combardt.Items.Add(Item3)
         Next i
