@@ -23,6 +23,8 @@ Public Class ConverterTests
     <Fact>
     Public Sub SapModelConvertsToTheFilesEnterDataLoads()
         Forms.mainform.kamya = True
+        ' The converted model is loaded as ETABS 9.x, the choice Enter Data would be given.
+        Etabs2013 = False
         ' The lines as sap_to_etabs.Button6 leaves them, then what Button3 runs.
         Dim s2k = File.ReadAllLines(Path.Combine(Samples, "frame.s2k"))
         s2k.CopyTo(S2kL, 0)

@@ -81,4 +81,15 @@ Public Class WallTests
         Assert.Equal("0.4", w.txtlrishe.Text)
         w.Close()
     End Sub
+
+    <Fact>
+    Public Sub PiecesOfAPierThatTurnACornerStayTwoWalls()
+        ' P1 runs from point 1 along X to (250, 0), then along Y to (250, 200), where no column stands.
+        LoadProject(Function(l) If(l.Contains("POINT ""4"""), l & vbLf & "  POINT ""5""  250  0" & vbLf & "  POINT ""6""  250  200",
+                                If(l.Contains("AREA ""W1"""), "  AREA ""W1""  PANEL  4  ""1""  ""5""  ""5""  ""1""  1  1  0  0" & vbLf & "  AREA ""W3""  PANEL  4  ""5""  ""6""  ""6""  ""5""  1  1  0  0",
+                                If(l.Contains("AREAASSIGN  ""W1"""), l & vbLf & l.Replace("W1", "W3"), l))))
+        Dim p1 = Enumerable.Range(1, nShearWall).Where(Function(i) ShearWall(i, 9) = "P1" And ShearWall(i, 2) = "STORY1")
+        Assert.Equal({"0", "250"}, p1.Select(Function(i) ShearWall(i, 22)).OrderBy(Function(x) x))
+        Assert.Equal({"0", "200"}, p1.Select(Function(i) ShearWall(i, 25)).OrderBy(Function(x) x))
+    End Sub
 End Class

@@ -344,6 +344,9 @@ L0:
                 tt(ii) = temp.Trim(""""c)
                 E2kw(i - i1F, ii) = tt(ii)
             Next
+            For x As Integer = ii + 1 To UBound(E2kw, 2)
+                E2kw(i - i1F, x) = ""
+            Next
         Next
 
 
@@ -371,7 +374,7 @@ L0:
                             ShearWall(i, 13) = E2kw(ll + 1, 5).Trim(""""c)   'pier Thickness
                             ShearWall(i, 14) = E2kw(ll + 1, 7).Trim(""""c)   'pier pvconc
                             ShearWall(i, 15) = E2kw(ll + 1, 9).Trim(""""c)   'pier angle
-                            If E2kw(ll + 1, 11) Is Nothing Then
+                            If E2kw(ll + 1, 11) = "" Then
                                 ' A uniform pier with nothing at token 11 gets 3 in column 16.
                                 ShearWall(i, 16) = 3
                             Else
@@ -520,13 +523,16 @@ L0:
                 E2kw(i - i1F, ii) = tt(ii)
             Next
         Next
-        ' For 2013 exports no sections are stored. The warning is shown and nSectionDesigner ends
-        ' at 0.
+        ' For 2013 exports no sections are stored. The warning is shown once if any is listed,
+        ' and nSectionDesigner ends at 0.
         If Etabs2013 Then
             Application.DoEvents()
-            If E2kw(i, 1) = "SDSECTION" Then
-                MsgBox("Wall section is not imported!!!!")
-            End If
+            For i = 1 To i2E - 1 - (i1F + 1)
+                If E2kw(i, 1) = "SDSECTION" Then
+                    MsgBox("Wall section is not imported!!!!")
+                    Exit For
+                End If
+            Next
         Else
 
             For i = 1 To i2E - 1 - (i1F + 1)
@@ -810,19 +816,24 @@ L0:
 
         ' Puts X in place of the point names in columns 22 and 24, and Y in 23 and 25. After this
         ' those columns hold coordinates, not names. Because of the ElseIf, a point matching
-        ' column 22 is not also checked against column 24 on the same row.
+        ' column 22 is not also checked against column 24 on the same row. Each end is replaced
+        ' once, so a later point named like a coordinate already written there does not match.
+        Dim done22(nShearWall) As Boolean
+        Dim done24(nShearWall) As Boolean
         For i = 1 To i2E - 1 - (i1F + 1)
             Application.DoEvents()
             For ix = 1 To nShearWall
 
-                If ShearWall(ix, 22) = E2kw(i, 2).Trim(""""c) Then
+                If Not done22(ix) AndAlso ShearWall(ix, 22) = E2kw(i, 2).Trim(""""c) Then
 
                     ShearWall(ix, 22) = E2kw(i, 3).Trim(""""c)
                     ShearWall(ix, 23) = E2kw(i, 4).Trim(""""c)
-                ElseIf ShearWall(ix, 24) = E2kw(i, 2).Trim(""""c) Then
+                    done22(ix) = True
+                ElseIf Not done24(ix) AndAlso ShearWall(ix, 24) = E2kw(i, 2).Trim(""""c) Then
 
                     ShearWall(ix, 24) = E2kw(i, 3).Trim(""""c)
                     ShearWall(ix, 25) = E2kw(i, 4).Trim(""""c)
+                    done24(ix) = True
 
                 End If
             Next
@@ -1653,13 +1664,15 @@ L0:
                 ShearWall(i, 25) = ShearWall(ii, 23) Then
 
                     ' Only pieces on the same story with the same property, both thickness values
-                    ' and the same pier are joined. A change of pier or thickness keeps the pieces
-                    ' apart.
+                    ' and the same pier, that both keep X or both keep Y from start to end, are
+                    ' joined. A change of pier, thickness or direction keeps the pieces apart.
                     If ShearWall(i, 2) = ShearWall(ii, 2) And
                             ShearWall(i, 3) = ShearWall(ii, 3) And
                             ShearWall(i, 6) = ShearWall(ii, 6) And
                             ShearWall(i, 7) = ShearWall(ii, 7) And
-                            ShearWall(i, 9) = ShearWall(ii, 9) Then
+                            ShearWall(i, 9) = ShearWall(ii, 9) And
+                            (Val(ShearWall(i, 22)) = Val(ShearWall(i, 24))) = (Val(ShearWall(ii, 22)) = Val(ShearWall(ii, 24))) And
+                            (Val(ShearWall(i, 23)) = Val(ShearWall(i, 25))) = (Val(ShearWall(ii, 23)) = Val(ShearWall(ii, 25))) Then
                         ' Piece i takes over ii's far end and its end grid labels, so later pieces
                         ' in the inner loop are compared with the new end. Pieces the inner loop
                         ' already passed are not looked at again for i. Example: piece A from x=0
