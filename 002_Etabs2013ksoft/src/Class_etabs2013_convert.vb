@@ -31,10 +31,13 @@ Public Class Class_etabs2013_convert
 
     ''' <summary>
     ''' Fills column_string, beam_string and wall_string from the names of the user tables in the
-    ''' open database. These shared fields are never cleared here, so values from an earlier
-    ''' database stay set if the new one lacks a matching table.
+    ''' open database. These shared fields are cleared first, so values from an earlier
+    ''' database do not stay set if the new one lacks a matching table.
     ''' </summary>
     Private Shared Sub read_table_names()
+        column_string = vbNullString
+        beam_string = vbNullString
+        wall_string = vbNullString
         Dim cmd As New OleDbCommand()
         Dim dr As OleDbDataReader = Nothing
         cmd.Connection = con
@@ -124,8 +127,7 @@ Public Class Class_etabs2013_convert
         con.Open()
         save_path = txt_save_path
         load_txt_file()
-        ' column_design has no Try block, so a failure there skips every later report and leaves
-        ' the connection open.
+        ' column_design shows its own errors, so a failure there does not skip the later reports.
         column_design()
         column_check()
         BEAM_design()
@@ -201,6 +203,7 @@ Public Class Class_etabs2013_convert
             ' not, and values are not padded, so column alignment under the header depends on
             ' value lengths.
             Dim txt_temp1 As String = """"
+            Try
             While rdr.Read
                 If rdr.GetString(5) = "Check" Then
                     ecd_frame.Write("       " & txt_temp1 & rdr.GetString(0) & txt_temp1 & "       ")
@@ -221,6 +224,9 @@ Public Class Class_etabs2013_convert
                     ecd_frame.WriteLine(txt_temp1 & rdr.GetString(15) & txt_temp1 & "    ")
                 End If
             End While
+            Finally
+                rdr.Close()
+            End Try
             ecd_frame.WriteLine()
             ecd_frame.Close()
         Catch ex As Exception
@@ -236,6 +242,7 @@ Public Class Class_etabs2013_convert
     Private Shared Sub column_design() 'Kol
         Dim ecd_frame As StreamWriter
         ecd_frame = New StreamWriter(save_path & "_frame.txt", True)
+        Try
         ecd_frame.Write(" ETABS " & etabs_version & " File:ECD  Units:Kgf-cm")
         ecd_frame.WriteLine("  ECD 15, " & System.DateTime.Now.Year & " " & System.DateTime.Now.TimeOfDay.Hours & ":" & System.DateTime.Now.TimeOfDay.Minutes & "  PAGE 1")
         ecd_frame.WriteLine()
@@ -251,6 +258,7 @@ Public Class Class_etabs2013_convert
         cmd.CommandText = "SELECT *  FROM [" & column_string & "]"
         Dim txt_temp1 As String = """"
         rdr = cmd.ExecuteReader
+        Try
         While rdr.Read
             If rdr.GetString(5) = "Design" Then
                 ecd_frame.Write("       " & txt_temp1 & rdr.GetString(0) & txt_temp1 & "       ")
@@ -266,8 +274,15 @@ Public Class Class_etabs2013_convert
                 ecd_frame.WriteLine(txt_temp1 & rdr.GetString(15) & txt_temp1 & "    ")
             End If
         End While
+        Finally
+            rdr.Close()
+        End Try
         ecd_frame.WriteLine()
-        ecd_frame.Close()
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            ecd_frame.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Every row of the beam table is written, with no filter on row type.
@@ -275,6 +290,7 @@ Public Class Class_etabs2013_convert
     Private Shared Sub BEAM_design() 'TIR
         Dim ecd_frame As StreamWriter
         ecd_frame = New StreamWriter(save_path & "_frame.txt", True)
+        Try
         ecd_frame.Write(" ETABS " & etabs_version & " File:ECD  Units:Kgf-cm")
         ecd_frame.WriteLine("  ECD 15, " & System.DateTime.Now.Year & " " & System.DateTime.Now.TimeOfDay.Hours & ":" & System.DateTime.Now.TimeOfDay.Minutes & "  PAGE 2")
         ecd_frame.WriteLine()
@@ -292,6 +308,7 @@ Public Class Class_etabs2013_convert
 
         cmd.CommandText = "SELECT *  FROM [" & beam_string & "]"
         rdr = cmd.ExecuteReader
+        Try
         While rdr.Read
             ecd_frame.Write("       " & txt_temp1 & rdr.GetString(0) & txt_temp1 & "       ") 'Story
             ecd_frame.Write(txt_temp1 & rdr.GetString(1) & txt_temp1 & "   ") 'beam
@@ -307,8 +324,15 @@ Public Class Class_etabs2013_convert
             ecd_frame.WriteLine(txt_temp1 & rdr.GetString(16) & txt_temp1 & "    ")
 
         End While
+        Finally
+            rdr.Close()
+        End Try
         ecd_frame.WriteLine()
-        ecd_frame.Close()
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            ecd_frame.Close()
+        End Try
     End Sub
 #End Region
 
@@ -359,6 +383,7 @@ Public Class Class_etabs2013_convert
             cmd.CommandText = "SELECT *  FROM [" & wall_string & "]"
 
             rdr = cmd.ExecuteReader
+            Try
             While rdr.Read
                 ' DesignType is compared after ToUpper, so the stored case does not matter. A null
                 ' DesignType makes GetString throw, which ends this section at that row.
@@ -401,6 +426,9 @@ Public Class Class_etabs2013_convert
                 End If
 
             End While
+            Finally
+                rdr.Close()
+            End Try
         Catch ex As Exception
             ' An error only writes to the console. The section stops at the failing row and the
             ' next section's header is still written.
@@ -426,6 +454,7 @@ Public Class Class_etabs2013_convert
             cmd.CommandText = "SELECT *  FROM [" & wall_string & "]"
 
             rdr = cmd.ExecuteReader
+            Try
             While rdr.Read
                 If rdr.GetString(rdr.GetOrdinal("DesignType")).ToUpper = "UNIFORM" Then
                     ' The check section lists only uniform rows that have a D/C ratio. The design
@@ -479,6 +508,9 @@ Public Class Class_etabs2013_convert
                 End If
 
             End While
+            Finally
+                rdr.Close()
+            End Try
         Catch ex As Exception
             Console.WriteLine("an error occured (sytalin6464)")
         End Try
@@ -502,6 +534,7 @@ Public Class Class_etabs2013_convert
             cmd.CommandText = "SELECT *  FROM [" & wall_string & "]"
 
             rdr = cmd.ExecuteReader
+            Try
             While rdr.Read
                 If rdr.GetString(rdr.GetOrdinal("DesignType")).ToUpper = "UNIFORM" Then
                     If rdr.GetValue(rdr.GetOrdinal("ReinfPercent")).ToString <> vbNullString Then
@@ -555,6 +588,9 @@ Public Class Class_etabs2013_convert
                 End If
 
             End While
+            Finally
+                rdr.Close()
+            End Try
         Catch ex As Exception
             Console.WriteLine("an error occured (sytalin6464)")
         End Try
@@ -579,6 +615,7 @@ Public Class Class_etabs2013_convert
                 cmd.CommandText = "SELECT *  FROM [" & wall_string & "]"
 
                 rdr = cmd.ExecuteReader
+                Try
                 While rdr.Read
                     ' "SECTION DESIGNER" rows are the general-reinforcing piers. The PierSec
                     ' column is read only for them.
@@ -621,6 +658,9 @@ Public Class Class_etabs2013_convert
                     End If
 
                 End While
+                Finally
+                    rdr.Close()
+                End Try
             End If
 
         Catch ex As Exception
@@ -645,6 +685,7 @@ Public Class Class_etabs2013_convert
                 cmd.CommandText = "SELECT *  FROM [" & wall_string & "]"
 
                 rdr = cmd.ExecuteReader
+                Try
                 While rdr.Read
                     If rdr.GetString(rdr.GetOrdinal("DesignType")).ToUpper = "SECTION DESIGNER" Then
                         If rdr.GetValue(rdr.GetOrdinal("ReinfPercent")).ToString <> vbNullString Then
@@ -688,6 +729,9 @@ Public Class Class_etabs2013_convert
                     End If
 
                 End While
+                Finally
+                    rdr.Close()
+                End Try
             End If
 
         Catch ex As Exception
