@@ -225,21 +225,21 @@ Module safe_load_m
             con.Open()
 
 
-            Dim table_name1987819802 = "Slab Properties 02 - Solid Slabs"
-            Dim check1987819802 As Boolean = check_TableExists(con, table_name1987819802)
+            Dim table_name = "Slab Properties 02 - Solid Slabs"
+            Dim table_exists As Boolean = check_TableExists(con, table_name)
 
 
-            Dim table_name1987819802_1 = "Slab Property Definitions"
-            Dim check1987819802_1 As Boolean = check_TableExists(con, table_name1987819802_1)
+            Dim other_table_name = "Slab Property Definitions"
+            Dim other_table_exists As Boolean = check_TableExists(con, other_table_name)
 
-            Dim table_name1987819802_222 As Object = ""
-            If check1987819802 Then
-                table_name1987819802_222 = table_name1987819802
-            ElseIf check1987819802_1 Then
-                table_name1987819802_222 = table_name1987819802_1
+            Dim found_table_name As Object = ""
+            If table_exists Then
+                found_table_name = table_name
+            ElseIf other_table_exists Then
+                found_table_name = other_table_name
             End If
 
-            cmd.CommandText = "SELECT *  FROM [" & table_name1987819802_222 & "]"
+            cmd.CommandText = "SELECT *  FROM [" & found_table_name & "]"
 
             rdr = cmd.ExecuteReader()
             While rdr.Read = True
@@ -248,12 +248,12 @@ Module safe_load_m
                 ' The two formats keep the same data at different positions. The definitions table
                 ' skips its column 1, so fields 2 to 4 come from columns 2 to 4 there instead of 1
                 ' to 3.
-                If check1987819802 = True Then
+                If table_exists = True Then
                     s_Slabprosolidslab(index_1, 1) = rdr.GetValue(0).Trim(" ")
                     s_Slabprosolidslab(index_1, 2) = rdr.GetValue(1).Trim(" ")
                     s_Slabprosolidslab(index_1, 3) = rdr.GetValue(2).Trim(" ")
                     s_Slabprosolidslab(index_1, 4) = rdr.GetValue(3).ToString.Trim(" ")
-                ElseIf check1987819802_1 = True Then
+                ElseIf other_table_exists = True Then
                     s_Slabprosolidslab(index_1, 1) = rdr.GetValue(0).Trim(" ")
                     s_Slabprosolidslab(index_1, 2) = rdr.GetValue(2).Trim(" ")
                     s_Slabprosolidslab(index_1, 3) = rdr.GetValue(3).Trim(" ")
@@ -282,17 +282,17 @@ Module safe_load_m
         cmd.Connection = con
         con.Open()
 
-        Dim table_name1987819802 = "Slab Property Assignments"
-        Dim check1987819802 As Boolean = check_TableExists(con, table_name1987819802)
-        Dim table_name1987819802_1 = "Area Assignments - Section Properties"
-        Dim check1987819802_1 As Boolean = check_TableExists(con, table_name1987819802_1)
-        Dim table_name1987819802_222 As Object = ""
-        If check1987819802 Then
-            table_name1987819802_222 = table_name1987819802
-        ElseIf check1987819802_1 Then
-            table_name1987819802_222 = table_name1987819802_1
+        Dim table_name = "Slab Property Assignments"
+        Dim table_exists As Boolean = check_TableExists(con, table_name)
+        Dim other_table_name = "Area Assignments - Section Properties"
+        Dim other_table_exists As Boolean = check_TableExists(con, other_table_name)
+        Dim found_table_name As Object = ""
+        If table_exists Then
+            found_table_name = table_name
+        ElseIf other_table_exists Then
+            found_table_name = other_table_name
         End If
-        cmd.CommandText = "SELECT *  FROM [" & table_name1987819802_222 & "]"
+        cmd.CommandText = "SELECT *  FROM [" & found_table_name & "]"
         rdr = cmd.ExecuteReader()
 
         While rdr.Read = True
@@ -327,27 +327,27 @@ Module safe_load_m
         cmd.Connection = con
         con.Open()
 
-        Dim table_name1987819802 = "Load Assignments - Point Loads"
-        Dim check1987819802 As Boolean = check_TableExists(con, table_name1987819802)
-        Dim table_name1987819802_1 = "Joint Loads Assignments - Force"
-        Dim check1987819802_1 As Boolean = check_TableExists(con, table_name1987819802_1)
-        Dim table_name1987819802_222 As Object = ""
-        If check1987819802 Then
-            table_name1987819802_222 = table_name1987819802
-        ElseIf check1987819802_1 Then
-            table_name1987819802_222 = table_name1987819802_1
+        Dim table_name = "Load Assignments - Point Loads"
+        Dim table_exists As Boolean = check_TableExists(con, table_name)
+        Dim other_table_name = "Joint Loads Assignments - Force"
+        Dim other_table_exists As Boolean = check_TableExists(con, other_table_name)
+        Dim found_table_name As Object = ""
+        If table_exists Then
+            found_table_name = table_name
+        ElseIf other_table_exists Then
+            found_table_name = other_table_name
         End If
 
         ' Point loads are optional. With neither table present the connection is closed and the
         ' earlier arrays and count stay as they were.
-        If table_name1987819802_222 = "" Then
+        If found_table_name = "" Then
             Console.WriteLine("table_name is empty")
             con.Close()
 
 
         Else
 
-            cmd.CommandText = "SELECT *  FROM [" & table_name1987819802_222 & "]"
+            cmd.CommandText = "SELECT *  FROM [" & found_table_name & "]"
             rdr = cmd.ExecuteReader()
 
             While rdr.Read = True
@@ -390,19 +390,19 @@ Module safe_load_m
         con.Open()
 
 
-        Dim table_name1987819802 = "Grid Lines"
-        Dim check1987819802 As Boolean = check_TableExists(con, table_name1987819802)
-        Dim table_name1987819802_1 = "Grid Definitions - Grid Lines"
-        Dim check1987819802_1 As Boolean = check_TableExists(con, table_name1987819802_1)
-        Dim table_name1987819802_222 As Object = ""
-        If check1987819802 Then
-            table_name1987819802_222 = table_name1987819802
-        ElseIf check1987819802_1 Then
-            table_name1987819802_222 = table_name1987819802_1
+        Dim table_name = "Grid Lines"
+        Dim table_exists As Boolean = check_TableExists(con, table_name)
+        Dim other_table_name = "Grid Definitions - Grid Lines"
+        Dim other_table_exists As Boolean = check_TableExists(con, other_table_name)
+        Dim found_table_name As Object = ""
+        If table_exists Then
+            found_table_name = table_name
+        ElseIf other_table_exists Then
+            found_table_name = other_table_name
         End If
 
 
-        cmd.CommandText = "SELECT *  FROM [" & table_name1987819802_222 & "]"
+        cmd.CommandText = "SELECT *  FROM [" & found_table_name & "]"
         rdr = cmd.ExecuteReader()
 
         While rdr.Read = True
@@ -441,17 +441,17 @@ Module safe_load_m
         cmd.Connection = con
         con.Open()
 
-        Dim table_name1987819802 = "Object Geometry - Point Coordinates"
-        Dim check1987819802 As Boolean = check_TableExists(con, table_name1987819802)
-        Dim table_name1987819802_1 = "Point Object Connectivity"
-        Dim check1987819802_1 As Boolean = check_TableExists(con, table_name1987819802_1)
-        Dim table_name1987819802_222 As Object = ""
-        If check1987819802 Then
-            table_name1987819802_222 = table_name1987819802
-        ElseIf check1987819802_1 Then
-            table_name1987819802_222 = table_name1987819802_1
+        Dim table_name = "Object Geometry - Point Coordinates"
+        Dim table_exists As Boolean = check_TableExists(con, table_name)
+        Dim other_table_name = "Point Object Connectivity"
+        Dim other_table_exists As Boolean = check_TableExists(con, other_table_name)
+        Dim found_table_name As Object = ""
+        If table_exists Then
+            found_table_name = table_name
+        ElseIf other_table_exists Then
+            found_table_name = other_table_name
         End If
-        cmd.CommandText = "SELECT *  FROM [" & table_name1987819802_222 & "]"
+        cmd.CommandText = "SELECT *  FROM [" & found_table_name & "]"
         rdr = cmd.ExecuteReader()
 
         While rdr.Read = True
@@ -459,11 +459,11 @@ Module safe_load_m
             S_nPointCoordinates = index_1
             ' The older table holds X and Y in columns 1 and 2, the connectivity table in columns
             ' 3 and 4.
-            If check1987819802 Then
+            If table_exists Then
                 S_PointCoordinates(index_1, 1) = rdr.GetValue(0).Trim(" ")
                 S_PointCoordinates(index_1, 2) = rdr.GetValue(1).ToString.Trim(" ")
                 S_PointCoordinates(index_1, 3) = rdr.GetValue(2).ToString.Trim(" ")
-            ElseIf check1987819802_1 Then
+            ElseIf other_table_exists Then
                 S_PointCoordinates(index_1, 1) = rdr.GetValue(0).Trim(" ")
                 S_PointCoordinates(index_1, 2) = rdr.GetValue(3).ToString.Trim(" ")
                 S_PointCoordinates(index_1, 3) = rdr.GetValue(4).ToString.Trim(" ")
@@ -487,14 +487,14 @@ Module safe_load_m
         cmd.Connection = con
         con.Open()
 
-        Dim table_name1987819802 = "Object Geometry - Areas 01 - General"
-        Dim check1987819802 As Boolean = check_TableExists(con, table_name1987819802)
-        Dim table_name1987819802_1 = "Floor Object Connectivity"
-        Dim check1987819802_1 As Boolean = check_TableExists(con, table_name1987819802_1)
-        Dim table_name1987819802_222 As Object = ""
-        If check1987819802 Then
-            table_name1987819802_222 = table_name1987819802
-        ElseIf check1987819802_1 Then
+        Dim table_name = "Object Geometry - Areas 01 - General"
+        Dim table_exists As Boolean = check_TableExists(con, table_name)
+        Dim other_table_name = "Floor Object Connectivity"
+        Dim other_table_exists As Boolean = check_TableExists(con, other_table_name)
+        Dim found_table_name As Object = ""
+        If table_exists Then
+            found_table_name = table_name
+        ElseIf other_table_exists Then
             ' The connectivity format is handed off here while con is still open. The floor
             ' routine reads on it, and the null-area routine closes it, so these two calls must
             ' stay in this order.
@@ -503,7 +503,7 @@ Module safe_load_m
             Exit Sub
         End If
 
-        cmd.CommandText = "SELECT *  FROM [" & table_name1987819802_222 & "]"
+        cmd.CommandText = "SELECT *  FROM [" & found_table_name & "]"
         rdr = cmd.ExecuteReader()
 
         ' Declared outside the row loop on purpose. After a row's vertex loop, it holds the next
@@ -926,8 +926,8 @@ Module safe_load_m
 
 
 
-        Dim table_name1987819802_1 As Object = "Floor Object Connectivity"
-        cmd.CommandText = "SELECT *  FROM [" & table_name1987819802_1 & "]"
+        Dim other_table_name As Object = "Floor Object Connectivity"
+        cmd.CommandText = "SELECT *  FROM [" & other_table_name & "]"
         rdr = cmd.ExecuteReader()
         Dim index233 As Integer
 
@@ -1123,16 +1123,16 @@ Module safe_load_m
         cmd.Connection = con
 
 
-        Dim table_name1987819802_1 As Object = "Null Area Object Connectivity"
-        Dim check1987819802_1 As Boolean = check_TableExists(con, table_name1987819802_1)
+        Dim other_table_name As Object = "Null Area Object Connectivity"
+        Dim other_table_exists As Boolean = check_TableExists(con, other_table_name)
         ' The table is optional. Either branch closes the connection that S_AreaGeneral_sub
         ' opened.
-        If check1987819802_1 = False Then
+        If other_table_exists = False Then
             Console.WriteLine("table_name is empty")
             con.Close()
         Else
 
-            cmd.CommandText = "SELECT *  FROM [" & table_name1987819802_1 & "]"
+            cmd.CommandText = "SELECT *  FROM [" & other_table_name & "]"
             rdr = cmd.ExecuteReader()
             Dim index2 As Integer
             ' Continues numbering from the floor rows so both sets share S_AreaGeneral.
@@ -1320,18 +1320,18 @@ Module safe_load_m
         cmd.Connection = con
         con.Open()
 
-        Dim table_name1987819802 = "Concrete Slab Design 01 - Flexural And Shear Data"
-        Dim check1987819802 As Boolean = check_TableExists(con, table_name1987819802)
+        Dim table_name = "Concrete Slab Design 01 - Flexural And Shear Data"
+        Dim table_exists As Boolean = check_TableExists(con, table_name)
 
-        Dim table_name1987819802_1 = "Concrete Slab Design - Flexure and Shear Data"
-        Dim check1987819802_1 As Boolean = check_TableExists(con, table_name1987819802_1)
-        Dim table_name1987819802_222 As Object = ""
-        If check1987819802 Then
-            table_name1987819802_222 = table_name1987819802
-        ElseIf check1987819802_1 Then
-            table_name1987819802_222 = table_name1987819802_1
+        Dim other_table_name = "Concrete Slab Design - Flexure and Shear Data"
+        Dim other_table_exists As Boolean = check_TableExists(con, other_table_name)
+        Dim found_table_name As Object = ""
+        If table_exists Then
+            found_table_name = table_name
+        ElseIf other_table_exists Then
+            found_table_name = other_table_name
         End If
-        cmd.CommandText = "SELECT *  FROM [" & table_name1987819802_222 & "]"
+        cmd.CommandText = "SELECT *  FROM [" & found_table_name & "]"
         rdr = cmd.ExecuteReader()
         While rdr.Read = True
             index_1 += 1
@@ -1346,11 +1346,11 @@ Module safe_load_m
 
             ' The older table gives coordinates and layer by position, the newer one by column
             ' name. A missing name stores "null", which Val reads as 0.
-            If check1987819802 = True Then
+            If table_exists = True Then
                 S_ConcSlabDesign(index_1, 8) = rdr.GetValue(16).ToString.Trim(" ")
                 S_ConcSlabDesign(index_1, 9) = rdr.GetValue(17).ToString.Trim(" ")
                 S_ConcSlabDesign(index_1, 10) = rdr.GetValue(18).trim(" ")
-            ElseIf check1987819802_1 = True Then
+            ElseIf other_table_exists = True Then
 
                 S_ConcSlabDesign(index_1, 8) = Get_value_by_name(rdr, "GlobalX")
                 S_ConcSlabDesign(index_1, 9) = Get_value_by_name(rdr, "GlobalY")
