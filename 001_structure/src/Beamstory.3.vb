@@ -627,17 +627,17 @@ Partial Public Class Beamstory
 
         ' Rows arrive story by story, so the counter restarts whenever the row header changes,
         ' giving B-1, B-2 and so on per story.
-        Dim x333 As Integer = 0
+        Dim story_beam_number As Integer = 0
         For r = 0 To DG1.RowCount - 1
             Application.DoEvents()
             If r > 0 Then
                 If DG1.Rows.Item(r).HeaderCell.Value <> DG1.Rows.Item(r - 1).HeaderCell.Value Then
-                    x333 = 0
+                    story_beam_number = 0
                 End If
 
             End If
-            x333 = x333 + 1
-            DG1.Rows.Item(r).Cells(0).Value = "B-" & CStr(x333)
+            story_beam_number = story_beam_number + 1
+            DG1.Rows.Item(r).Cells(0).Value = "B-" & CStr(story_beam_number)
         Next
 
         DG_story.ColumnCount = 3

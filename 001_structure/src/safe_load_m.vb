@@ -508,9 +508,9 @@ Module safe_load_m
 
         ' Declared outside the row loop on purpose. After a row's vertex loop, it holds the next
         ' vertex number, which the following continuation row uses to pick its block of four.
-        Dim index233 As Integer
+        Dim vertex As Integer
         While rdr.Read = True
-            Dim index234 As Integer
+            Dim point_column As Integer
             ' A non-blank column 1 marks the first row of a new area; blank marks a continuation
             ' row.
             If rdr.GetValue(1).ToString.Trim(" ") <> "" Then
@@ -546,31 +546,31 @@ Module safe_load_m
                 ' With neither radio button checked no vertices are stored for this area.
                 If safe_frmsafe.radio_safe14.Checked = True Then
                     If Val(S_AreaGeneral(index_1, 10)) <= 4 Then
-                        index234 = 0
-                        For index233 = 1 To Val(S_AreaGeneral(index_1, 10))
-                            index234 += 1
-                            ' In this format point names sit in columns 2 to 5, hence index234 +
+                        point_column = 0
+                        For vertex = 1 To Val(S_AreaGeneral(index_1, 10))
+                            point_column += 1
+                            ' In this format point names sit in columns 2 to 5, hence point_column +
                             ' 1. Example: with a count of 6, vertices 1 to 4 fill fields 11 to 18,
-                            ' and the loop leaves index233 at 5 for the next row.
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            ' and the loop leaves vertex at 5 for the next row.
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
                     Else
-                        index234 = 0
-                        For index233 = 1 To 4
+                        point_column = 0
+                        For vertex = 1 To 4
 
-                            index234 += 1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            point_column += 1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
                     End If
 
                 ElseIf safe_frmsafe.radio_safe8.Checked = True Then
                     If Val(S_AreaGeneral(index_1, 10)) <= 4 Then
-                        index234 = 0
-                        For index233 = 1 To Val(S_AreaGeneral(index_1, 10))
-                            index234 += 1
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                        point_column = 0
+                        For vertex = 1 To Val(S_AreaGeneral(index_1, 10))
+                            point_column += 1
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -582,14 +582,14 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
                     Else
-                        index234 = 0
-                        For index233 = 1 To 4
-                            index234 += 1
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                        point_column = 0
+                        For vertex = 1 To 4
+                            point_column += 1
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -598,8 +598,8 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
 
                         Next
                     End If
@@ -608,111 +608,111 @@ Module safe_load_m
             End If
 
             ' Continuation rows write into index_1, the most recent area. They are matched by
-            ' index233 values 5, 9, ... 37, so up to 40 vertices are supported.
+            ' vertex values 5, 9, ... 37, so up to 40 vertices are supported.
             If safe_frmsafe.radio_safe14.Checked = True Then
                 If rdr.IsDBNull(1) = True Then
                     ' Example: a six-vertex area leaves 5 after its first row. This row fills
-                    ' vertices 5 and 6, stops at the first null cell and leaves index233 at 7. Any
+                    ' vertices 5 and 6, stops at the first null cell and leaves vertex at 7. Any
                     ' further continuation row then matches no branch. An area with four or fewer
                     ' vertices also leaves a value that matches no branch.
-                    If index233 = 5 Then
-                        index234 = 0
-                        For index233 = 5 To 8
-                            index234 += 1
+                    If vertex = 5 Then
+                        point_column = 0
+                        For vertex = 5 To 8
+                            point_column += 1
                             ' A null point cell ends the outline.
-                            If rdr.IsDBNull(index234 + 1) = True Then
+                            If rdr.IsDBNull(point_column + 1) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
 
-                    ElseIf index233 = 9 Then
-                        index234 = 0
-                        For index233 = 9 To 12
-                            index234 += 1
-                            If rdr.IsDBNull(index234 + 1) = True Then
+                    ElseIf vertex = 9 Then
+                        point_column = 0
+                        For vertex = 9 To 12
+                            point_column += 1
+                            If rdr.IsDBNull(point_column + 1) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
 
-                    ElseIf index233 = 13 Then
-                        index234 = 0
-                        For index233 = 13 To 16
-                            index234 += 1
-                            If rdr.IsDBNull(index234 + 1) = True Then
+                    ElseIf vertex = 13 Then
+                        point_column = 0
+                        For vertex = 13 To 16
+                            point_column += 1
+                            If rdr.IsDBNull(point_column + 1) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
 
-                    ElseIf index233 = 17 Then
-                        index234 = 0
-                        For index233 = 17 To 20
-                            index234 += 1
-                            If rdr.IsDBNull(index234 + 1) = True Then
+                    ElseIf vertex = 17 Then
+                        point_column = 0
+                        For vertex = 17 To 20
+                            point_column += 1
+                            If rdr.IsDBNull(point_column + 1) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
 
-                    ElseIf index233 = 21 Then
-                        index234 = 0
-                        For index233 = 21 To 24
-                            index234 += 1
-                            If rdr.IsDBNull(index234 + 1) = True Then
+                    ElseIf vertex = 21 Then
+                        point_column = 0
+                        For vertex = 21 To 24
+                            point_column += 1
+                            If rdr.IsDBNull(point_column + 1) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
 
-                    ElseIf index233 = 25 Then
-                        index234 = 0
-                        For index233 = 25 To 28
-                            index234 += 1
-                            If rdr.IsDBNull(index234 + 1) = True Then
+                    ElseIf vertex = 25 Then
+                        point_column = 0
+                        For vertex = 25 To 28
+                            point_column += 1
+                            If rdr.IsDBNull(point_column + 1) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
 
-                    ElseIf index233 = 29 Then
-                        index234 = 0
-                        For index233 = 29 To 32
-                            index234 += 1
-                            If rdr.IsDBNull(index234 + 1) = True Then
+                    ElseIf vertex = 29 Then
+                        point_column = 0
+                        For vertex = 29 To 32
+                            point_column += 1
+                            If rdr.IsDBNull(point_column + 1) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
 
-                    ElseIf index233 = 33 Then
-                        index234 = 0
-                        For index233 = 33 To 36
-                            index234 += 1
-                            If rdr.IsDBNull(index234 + 1) = True Then
+                    ElseIf vertex = 33 Then
+                        point_column = 0
+                        For vertex = 33 To 36
+                            point_column += 1
+                            If rdr.IsDBNull(point_column + 1) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
 
-                    ElseIf index233 = 37 Then
-                        index234 = 0
-                        For index233 = 37 To 40
-                            index234 += 1
-                            If rdr.IsDBNull(index234 + 1) = True Then
+                    ElseIf vertex = 37 Then
+                        point_column = 0
+                        For vertex = 37 To 40
+                            point_column += 1
+                            If rdr.IsDBNull(point_column + 1) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234 + 1), "x")
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234 + 1), "y")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column + 1), "x")
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column + 1), "y")
                         Next
 
                     End If
@@ -722,14 +722,14 @@ Module safe_load_m
                 ' Same continuation scheme for the comma format, except a blank string marks both
                 ' the continuation row and the end of the outline.
                 If rdr.GetValue(1).ToString.Trim(" ") = "" Then
-                    If index233 = 5 Then
-                        index234 = 0
-                        For index233 = 5 To 8
-                            index234 += 1
-                            If rdr.GetValue(index234 + 1).ToString.Trim(" ") = "" Then
+                    If vertex = 5 Then
+                        point_column = 0
+                        For vertex = 5 To 8
+                            point_column += 1
+                            If rdr.GetValue(point_column + 1).ToString.Trim(" ") = "" Then
                                 Exit For
                             End If
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -738,18 +738,18 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
 
-                    ElseIf index233 = 9 Then
-                        index234 = 0
-                        For index233 = 9 To 12
-                            index234 += 1
-                            If rdr.GetValue(index234 + 1).ToString.Trim(" ") = "" Then
+                    ElseIf vertex = 9 Then
+                        point_column = 0
+                        For vertex = 9 To 12
+                            point_column += 1
+                            If rdr.GetValue(point_column + 1).ToString.Trim(" ") = "" Then
                                 Exit For
                             End If
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -758,18 +758,18 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
 
-                    ElseIf index233 = 13 Then
-                        index234 = 0
-                        For index233 = 13 To 16
-                            index234 += 1
-                            If rdr.GetValue(index234 + 1).ToString.Trim(" ") = "" Then
+                    ElseIf vertex = 13 Then
+                        point_column = 0
+                        For vertex = 13 To 16
+                            point_column += 1
+                            If rdr.GetValue(point_column + 1).ToString.Trim(" ") = "" Then
                                 Exit For
                             End If
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -778,18 +778,18 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
 
-                    ElseIf index233 = 17 Then
-                        index234 = 0
-                        For index233 = 17 To 20
-                            index234 += 1
-                            If rdr.GetValue(index234 + 1).ToString.Trim(" ") = "" Then
+                    ElseIf vertex = 17 Then
+                        point_column = 0
+                        For vertex = 17 To 20
+                            point_column += 1
+                            If rdr.GetValue(point_column + 1).ToString.Trim(" ") = "" Then
                                 Exit For
                             End If
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -798,18 +798,18 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
 
-                    ElseIf index233 = 21 Then
-                        index234 = 0
-                        For index233 = 21 To 24
-                            index234 += 1
-                            If rdr.GetValue(index234 + 1).ToString.Trim(" ") = "" Then
+                    ElseIf vertex = 21 Then
+                        point_column = 0
+                        For vertex = 21 To 24
+                            point_column += 1
+                            If rdr.GetValue(point_column + 1).ToString.Trim(" ") = "" Then
                                 Exit For
                             End If
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -818,18 +818,18 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
 
-                    ElseIf index233 = 25 Then
-                        index234 = 0
-                        For index233 = 25 To 28
-                            index234 += 1
-                            If rdr.GetValue(index234 + 1).ToString.Trim(" ") = "" Then
+                    ElseIf vertex = 25 Then
+                        point_column = 0
+                        For vertex = 25 To 28
+                            point_column += 1
+                            If rdr.GetValue(point_column + 1).ToString.Trim(" ") = "" Then
                                 Exit For
                             End If
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -838,18 +838,18 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
 
-                    ElseIf index233 = 29 Then
-                        index234 = 0
-                        For index233 = 29 To 32
-                            index234 += 1
-                            If rdr.GetValue(index234 + 1).ToString.Trim(" ") = "" Then
+                    ElseIf vertex = 29 Then
+                        point_column = 0
+                        For vertex = 29 To 32
+                            point_column += 1
+                            If rdr.GetValue(point_column + 1).ToString.Trim(" ") = "" Then
                                 Exit For
                             End If
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -858,18 +858,18 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
 
-                    ElseIf index233 = 33 Then
-                        index234 = 0
-                        For index233 = 33 To 36
-                            index234 += 1
-                            If rdr.GetValue(index234 + 1).ToString.Trim(" ") = "" Then
+                    ElseIf vertex = 33 Then
+                        point_column = 0
+                        For vertex = 33 To 36
+                            point_column += 1
+                            If rdr.GetValue(point_column + 1).ToString.Trim(" ") = "" Then
                                 Exit For
                             End If
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -878,18 +878,18 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
 
-                    ElseIf index233 = 37 Then
-                        index234 = 0
-                        For index233 = 37 To 40
-                            index234 += 1
-                            If rdr.GetValue(index234 + 1).ToString.Trim(" ") = "" Then
+                    ElseIf vertex = 37 Then
+                        point_column = 0
+                        For vertex = 37 To 40
+                            point_column += 1
+                            If rdr.GetValue(point_column + 1).ToString.Trim(" ") = "" Then
                                 Exit For
                             End If
-                            Dim strr As String = rdr.GetValue(index234 + 1).trim(" ")
+                            Dim strr As String = rdr.GetValue(point_column + 1).trim(" ")
                             Dim StartIndex As Integer
                             Dim Search_Text As String
                             Dim value1 As String
@@ -898,8 +898,8 @@ Module safe_load_m
                             StartIndex = InStr(strr, Search_Text)
                             value1 = strr.Substring(0, StartIndex - 1)
                             value2 = strr.Substring(StartIndex + Search_Text.Length - 1)
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = value1
-                            S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = value2
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = value1
+                            S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = value2
                         Next
 
                     End If
@@ -929,9 +929,9 @@ Module safe_load_m
         Dim other_table_name As Object = "Floor Object Connectivity"
         cmd.CommandText = "SELECT *  FROM [" & other_table_name & "]"
         rdr = cmd.ExecuteReader()
-        Dim index233 As Integer
+        Dim vertex As Integer
 
-        Dim index234 As Integer
+        Dim point_column As Integer
         ' Maps an area name to the total of its non-blank point cells (columns 1 to 4) over all
         ' rows with that name. Example: rows with 4 and 2 points under one name give 6.
         Dim ds As New Dictionary(Of String, Integer)()
@@ -957,7 +957,7 @@ Module safe_load_m
 
         While rdr.Read = True
             ' A non-blank column 6 starts a new area. Point names are in columns 1 to 4, so
-            ' index234 is used without an offset.
+            ' point_column is used without an offset.
             If rdr.GetValue(6).ToString.TRIM(" ") <> "" Then
 
                 index_1 += 1
@@ -983,122 +983,122 @@ Module safe_load_m
                     End If
                 Next
                 If Val(S_AreaGeneral(index_1, 10)) <= 4 Then
-                    index234 = 0
-                    For index233 = 1 To Val(S_AreaGeneral(index_1, 10))
-                        index234 += 1
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                    point_column = 0
+                    For vertex = 1 To Val(S_AreaGeneral(index_1, 10))
+                        point_column += 1
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
                 Else
-                    index234 = 0
-                    For index233 = 1 To 4
-                        index234 += 1
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                    point_column = 0
+                    For vertex = 1 To 4
+                        point_column += 1
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
                 End If
 
             End If
-            ' A null column 6 marks a continuation row. The same carried-over index233 scheme
+            ' A null column 6 marks a continuation row. The same carried-over vertex scheme
             ' applies as in S_AreaGeneral_sub.
             If rdr.IsDBNull(6) = True Then
-                If index233 = 5 Then
-                    index234 = 0
-                    For index233 = 5 To 8
-                        index234 += 1
-                        If rdr.IsDBNull(index234) = True Then
+                If vertex = 5 Then
+                    point_column = 0
+                    For vertex = 5 To 8
+                        point_column += 1
+                        If rdr.IsDBNull(point_column) = True Then
                             Exit For
                         End If
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
 
-                ElseIf index233 = 9 Then
-                    index234 = 0
-                    For index233 = 9 To 12
-                        index234 += 1
-                        If rdr.IsDBNull(index234) = True Then
+                ElseIf vertex = 9 Then
+                    point_column = 0
+                    For vertex = 9 To 12
+                        point_column += 1
+                        If rdr.IsDBNull(point_column) = True Then
                             Exit For
                         End If
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
 
-                ElseIf index233 = 13 Then
-                    index234 = 0
-                    For index233 = 13 To 16
-                        index234 += 1
-                        If rdr.IsDBNull(index234) = True Then
+                ElseIf vertex = 13 Then
+                    point_column = 0
+                    For vertex = 13 To 16
+                        point_column += 1
+                        If rdr.IsDBNull(point_column) = True Then
                             Exit For
                         End If
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
 
-                ElseIf index233 = 17 Then
-                    index234 = 0
-                    For index233 = 17 To 20
-                        index234 += 1
-                        If rdr.IsDBNull(index234) = True Then
+                ElseIf vertex = 17 Then
+                    point_column = 0
+                    For vertex = 17 To 20
+                        point_column += 1
+                        If rdr.IsDBNull(point_column) = True Then
                             Exit For
                         End If
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
 
-                ElseIf index233 = 21 Then
-                    index234 = 0
-                    For index233 = 21 To 24
-                        index234 += 1
-                        If rdr.IsDBNull(index234) = True Then
+                ElseIf vertex = 21 Then
+                    point_column = 0
+                    For vertex = 21 To 24
+                        point_column += 1
+                        If rdr.IsDBNull(point_column) = True Then
                             Exit For
                         End If
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
 
-                ElseIf index233 = 25 Then
-                    index234 = 0
-                    For index233 = 25 To 28
-                        index234 += 1
-                        If rdr.IsDBNull(index234) = True Then
+                ElseIf vertex = 25 Then
+                    point_column = 0
+                    For vertex = 25 To 28
+                        point_column += 1
+                        If rdr.IsDBNull(point_column) = True Then
                             Exit For
                         End If
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
 
-                ElseIf index233 = 29 Then
-                    index234 = 0
-                    For index233 = 29 To 32
-                        index234 += 1
-                        If rdr.IsDBNull(index234) = True Then
+                ElseIf vertex = 29 Then
+                    point_column = 0
+                    For vertex = 29 To 32
+                        point_column += 1
+                        If rdr.IsDBNull(point_column) = True Then
                             Exit For
                         End If
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
 
-                ElseIf index233 = 33 Then
-                    index234 = 0
-                    For index233 = 33 To 36
-                        index234 += 1
-                        If rdr.IsDBNull(index234) = True Then
+                ElseIf vertex = 33 Then
+                    point_column = 0
+                    For vertex = 33 To 36
+                        point_column += 1
+                        If rdr.IsDBNull(point_column) = True Then
                             Exit For
                         End If
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
 
-                ElseIf index233 = 37 Then
-                    index234 = 0
-                    For index233 = 37 To 40
-                        index234 += 1
-                        If rdr.IsDBNull(index234) = True Then
+                ElseIf vertex = 37 Then
+                    point_column = 0
+                    For vertex = 37 To 40
+                        point_column += 1
+                        If rdr.IsDBNull(point_column) = True Then
                             Exit For
                         End If
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                        S_AreaGeneral(index_1, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                        S_AreaGeneral(index_1, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                     Next
 
                 End If
@@ -1119,7 +1119,7 @@ Module safe_load_m
         '==============================================
         Dim cmd As New OleDbCommand
         Dim rdr As OleDbDataReader = Nothing
-        Dim index233 As Integer
+        Dim vertex As Integer
         cmd.Connection = con
 
 
@@ -1137,7 +1137,7 @@ Module safe_load_m
             Dim index2 As Integer
             ' Continues numbering from the floor rows so both sets share S_AreaGeneral.
             index2 = S_nAreaGeneral
-            Dim index234 As Integer
+            Dim point_column As Integer
             Dim ds As New Dictionary(Of String, Integer)()
 
             While rdr.Read = True
@@ -1182,120 +1182,120 @@ Module safe_load_m
                         End If
                     Next
                     If Val(S_AreaGeneral(index2, 10)) <= 4 Then
-                        index234 = 0
-                        For index233 = 1 To Val(S_AreaGeneral(index2, 10))
-                            index234 += 1
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        point_column = 0
+                        For vertex = 1 To Val(S_AreaGeneral(index2, 10))
+                            point_column += 1
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
                     Else
-                        index234 = 0
-                        For index233 = 1 To 4
-                            index234 += 1
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                        point_column = 0
+                        For vertex = 1 To 4
+                            point_column += 1
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
                     End If
 
                 End If
                 If rdr.IsDBNull(6) = True Then
-                    If index233 = 5 Then
-                        index234 = 0
-                        For index233 = 5 To 8
-                            index234 += 1
-                            If rdr.IsDBNull(index234) = True Then
+                    If vertex = 5 Then
+                        point_column = 0
+                        For vertex = 5 To 8
+                            point_column += 1
+                            If rdr.IsDBNull(point_column) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
 
-                    ElseIf index233 = 9 Then
-                        index234 = 0
-                        For index233 = 9 To 12
-                            index234 += 1
-                            If rdr.IsDBNull(index234) = True Then
+                    ElseIf vertex = 9 Then
+                        point_column = 0
+                        For vertex = 9 To 12
+                            point_column += 1
+                            If rdr.IsDBNull(point_column) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
 
-                    ElseIf index233 = 13 Then
-                        index234 = 0
-                        For index233 = 13 To 16
-                            index234 += 1
-                            If rdr.IsDBNull(index234) = True Then
+                    ElseIf vertex = 13 Then
+                        point_column = 0
+                        For vertex = 13 To 16
+                            point_column += 1
+                            If rdr.IsDBNull(point_column) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
 
-                    ElseIf index233 = 17 Then
-                        index234 = 0
-                        For index233 = 17 To 20
-                            index234 += 1
-                            If rdr.IsDBNull(index234) = True Then
+                    ElseIf vertex = 17 Then
+                        point_column = 0
+                        For vertex = 17 To 20
+                            point_column += 1
+                            If rdr.IsDBNull(point_column) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
 
-                    ElseIf index233 = 21 Then
-                        index234 = 0
-                        For index233 = 21 To 24
-                            index234 += 1
-                            If rdr.IsDBNull(index234) = True Then
+                    ElseIf vertex = 21 Then
+                        point_column = 0
+                        For vertex = 21 To 24
+                            point_column += 1
+                            If rdr.IsDBNull(point_column) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
 
-                    ElseIf index233 = 25 Then
-                        index234 = 0
-                        For index233 = 25 To 28
-                            index234 += 1
-                            If rdr.IsDBNull(index234) = True Then
+                    ElseIf vertex = 25 Then
+                        point_column = 0
+                        For vertex = 25 To 28
+                            point_column += 1
+                            If rdr.IsDBNull(point_column) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
 
-                    ElseIf index233 = 29 Then
-                        index234 = 0
-                        For index233 = 29 To 32
-                            index234 += 1
-                            If rdr.IsDBNull(index234) = True Then
+                    ElseIf vertex = 29 Then
+                        point_column = 0
+                        For vertex = 29 To 32
+                            point_column += 1
+                            If rdr.IsDBNull(point_column) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
 
-                    ElseIf index233 = 33 Then
-                        index234 = 0
-                        For index233 = 33 To 36
-                            index234 += 1
-                            If rdr.IsDBNull(index234) = True Then
+                    ElseIf vertex = 33 Then
+                        point_column = 0
+                        For vertex = 33 To 36
+                            point_column += 1
+                            If rdr.IsDBNull(point_column) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
 
-                    ElseIf index233 = 37 Then
-                        index234 = 0
-                        For index233 = 37 To 40
-                            index234 += 1
-                            If rdr.IsDBNull(index234) = True Then
+                    ElseIf vertex = 37 Then
+                        point_column = 0
+                        For vertex = 37 To 40
+                            point_column += 1
+                            If rdr.IsDBNull(point_column) = True Then
                                 Exit For
                             End If
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 1) = point_to_coordinate(rdr.GetValue(index234), "x")
-                            S_AreaGeneral(index2, 10 + 2 * index233 - 0) = point_to_coordinate(rdr.GetValue(index234), "y")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 1) = point_to_coordinate(rdr.GetValue(point_column), "x")
+                            S_AreaGeneral(index2, 10 + 2 * vertex - 0) = point_to_coordinate(rdr.GetValue(point_column), "y")
                         Next
 
                     End If
