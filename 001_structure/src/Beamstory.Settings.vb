@@ -315,7 +315,6 @@ Partial Public Class Beamstory
                 Next
                 line = objReader.ReadLine()
             Loop
-            objReader.Close()
             ' The count ends as the index of the last filled row. Three lines fill rows 0 to 2 and
             ' leave it at 2. An empty file skips the loop and leaves it at -1. Rows past the new
             ' count are never cleared, so entries from an earlier, longer file remain.

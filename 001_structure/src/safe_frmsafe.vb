@@ -256,7 +256,6 @@ Public Class safe_frmsafe
                 s = sr.ReadLine
             Loop
 
-            sr.Close()
             End Using
             ' The count ends one below the number of lines read, e.g. 3 lines gives 2, the index
             ' of the last filled row; an empty file gives -1. If the file is missing or a row
