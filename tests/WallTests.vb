@@ -11,7 +11,7 @@ Public Class WallTests
     ''' </summary>
     Friend Shared Sub LoadProject(Optional ByVal edit As Func(Of String, String) = Nothing)
         [structure].My.MyProject.Forms.mainform.kamya = True
-        For Each t As Array In {_Data.LineAssign, _Data.ColumnLine, _Data.BeamLine, _Data.Floor, DrawM1.Xdirection_axe, DrawM1.Ydirection_axe}
+        For Each t As Array In {_Data.LineAssign, _Data.ColumnLine, _Data.BeamLine, _Data.Floor, _Data.ShearWall, DrawM1.Xdirection_axe, DrawM1.Ydirection_axe}
             Array.Clear(t, 0, t.Length)
         Next
         Dim copies = Path.Combine(Path.GetTempPath(), "walls_project")
@@ -63,6 +63,36 @@ Public Class WallTests
         ' The 90 cm lap of P1's vertical bar above the storey's floor.
         Dim lap = d.Entities.First(Function(e) e.Kind = "Polyline" AndAlso e.Points.Count = 4 AndAlso e.Color = 31).Points
         Assert.Equal(0.9, lap(1).Y - lap(0).Y, 3)
+    End Sub
+
+    <Fact>
+    Public Sub EachSectionHasItsWallsLengthItsHatchInItsOutlineAndItsTitleBesideIt()
+        ' P1 is checked, with the same bars on both storeys, and is 300 long on STORY2, 500 on
+        ' STORY1; SDW2 is a single bar.
+        Dim check = "P1   Top   12d   16d    20   0.500   DCON2   Left   DCON2   0.700   DCON2" & vbLf & "   Bottom   12d   16d    20   0.500   DCON2   Left   DCON2   0.700   DCON2"
+        LoadProject(Function(l)
+                        If l.Contains("POINT ""4""") Then Return l & vbLf & "  POINT ""5""  300  0"
+                        If l.Contains("AREA ""W1""") Then Return l & vbLf & "  AREA ""W3""  PANEL  4  ""1""  ""5""  ""5""  ""1""  1  1  0  0"
+                        If l.Contains("AREAASSIGN  ""W1""  ""STORY2""") Then Return l.Replace("W1", "W3")
+                        If l.Contains("POLYCORNER 1") Then Return "  SDSECTION  ""SDW2""  SHAPE ""Bar""  MATERIAL ""CONC""  SHAPETYPE ""REBAR""  BARSIZE ""16d""  X 0  Y 0"
+                        If l.Contains("SHAPE ""Wall""") Then Return ""
+                        If l.Contains("Ratio         Combo") Then Return l & vbLf & "STORY2   " & check & vbLf & "STORY1   " & check
+                        Return l.Replace("DESIGNCHECKUNIFORM ""DESIGN""", "DESIGNCHECKUNIFORM ""CHECK""")
+                    End Function)
+        Dim w = [structure].My.MyProject.Forms.wall1
+        Dim ok As EventHandler = Sub() w.ButtonX4.PerformClick()
+        AddHandler w.Shown, ok
+        w.ShowDialog()
+        RemoveHandler w.Shown, ok
+
+        Dim d = CadDrawing.FromHandle([structure].My.MyProject.Forms.Cad1.hDwg)
+        Dim titles = d.Entities.Where(Function(e) e.Kind = "Text" AndAlso ("" & e.Text).StartsWith("Shear Wall Section: ")).ToList()
+        Assert.Equal({"SDW2", "Section 1", "Section 2"}, titles.Select(Function(e) e.Text.Substring(20)).OrderBy(Function(t) t, StringComparer.Ordinal))
+        Dim hatches = d.Entities.Where(Function(e) e.Kind = "Hatch" AndAlso e.Text = "ANSI31").ToList()
+        Assert.Equal(2, hatches.Count)
+        Assert.All(hatches, Sub(h) Assert.Equal("Polyline", h.Paths.Single().Kind))
+        Dim bar = d.Entities.Last(Function(e) e.Kind = "Circle")
+        Assert.InRange(titles.Last().Points(0).X - bar.Points(0).X, 0, 1)
     End Sub
 
     <Fact>

@@ -115,6 +115,17 @@ Module wall_draw
 
         Next
 
+        ' Column 35 keeps each wall's plan length for the grouping in
+        ' shear_main_rebars_1 and for Draw_wall_section1.
+        For i = 1 To _Data.nShearWall
+            sw1 = Val(_Data.ShearWall(i, 22))
+            sw2 = Val(_Data.ShearWall(i, 23))
+            nsh = Val(_Data.ShearWall(i, 24))
+            nsh2 = Val(_Data.ShearWall(i, 25))
+            no = (((nsh2 - sw2) ^ 2 + (nsh - sw1) ^ 2) ^ 0.5)
+            _Data.ShearWall(i, 35) = no
+        Next
+
         Call shear_main_rebars_1()
         ' Everything after this goes into the new drawing, including the text style added next.
         CadFileNew(Cad1.hDwg, Cad1.hVecWnd)
@@ -127,16 +138,6 @@ Module wall_draw
         ' From here on, column 30 marks walls already drawn.
         For i = 1 To _Data.nShearWall
             _Data.ShearWall(i, 30) = 0
-        Next
-
-        ' Column 35 keeps each wall's plan length for Draw_wall_section1 and for later grouping.
-        For i = 1 To _Data.nShearWall
-            sw1 = Val(_Data.ShearWall(i, 22))
-            sw2 = Val(_Data.ShearWall(i, 23))
-            nsh = Val(_Data.ShearWall(i, 24))
-            nsh2 = Val(_Data.ShearWall(i, 25))
-            no = (((nsh2 - sw2) ^ 2 + (nsh - sw1) ^ 2) ^ 0.5)
-            _Data.ShearWall(i, 35) = no
         Next
 
         For i = 1 To _Data.nShearWall
@@ -714,7 +715,7 @@ Module wall_draw
     ''' </summary>
     Public Sub Draw_wall_section1(ByVal X0_wall As Single)
 
-        Dim sh_id As String
+        Dim sh_id, outline_id As String
         Dim SZZ(999), SZZZ(999) As Single
 
         Dim Color_Bon, Color_Dim, Color_Az, Color_Bar1, Color_Bar2, sizeX As Single
@@ -779,6 +780,7 @@ Module wall_draw
                     CadAddVertex(SZZZ(1), SZZ(1), 0)
                     sh_id = CadAddPolyline(Cad1.hDwg, 0, 0)
                     CadEntityPutColor(sh_id, Color_Bon)
+                    outline_id = sh_id
 
                     ' SIMPLIFIED walls are forced to an inset of 3 in column 16, and it stays in
                     ' ShearWall after this call.
@@ -953,7 +955,7 @@ Module wall_draw
                     Next
 
                     If _Data.ShearWall(i, 10) = "UNIFORM" And _Data.ShearWall(i, 17) = "CHECK" Then
-                        CadAddHatchPath(Cad1.hDwg, sh_id)
+                        CadAddHatchPath(Cad1.hDwg, outline_id)
                         sh_id = CadAddHatch(Cad1.hDwg, My.Application.Info.DirectoryPath & "\hatches.pat", "ANSI31", 50, 0)
                         CadEntityPutColor(sh_id, 251)
                     Else
@@ -1247,6 +1249,8 @@ Module wall_draw
 
                                 Point4.X = Point1.X
                                 Point4.Y = Point3.Y
+                                Point1_x1 = Math.Min(Point1_x1, Point1.X)
+                                Point1_y1 = Math.Min(Point1_y1, Point1.Y)
 
 
                                 CadClearVertices()
@@ -1360,6 +1364,8 @@ Module wall_draw
                                 Point1_y = Val(_Data.SDshape(j, 11))
                                 Point2_x = Val(_Data.SDshape(j, 12)) + X0_wall1
                                 Point2_y = Val(_Data.SDshape(j, 13))
+                                Point1_x1 = Math.Min(Point1_x1, Math.Min(Point1_x, Point2_x))
+                                Point1_y1 = Math.Min(Point1_y1, Math.Min(Point1_y, Point2_y))
                                 sh_id = CadAddLine(Cad1.hDwg, Point1_x, Point1_y, 0, Point2_x, Point2_y, 0)
                                 CadEntityPutColor(sh_id, 56)
 
@@ -1450,6 +1456,8 @@ Module wall_draw
                             If _Data.SDshape(j, 4) = "REBAR" Then
                                 Point1.X = Val(_Data.SDshape(j, 10)) + X0_wall1
                                 Point1.Y = Val(_Data.SDshape(j, 11))
+                                Point1_x1 = Math.Min(Point1_x1, Point1.X)
+                                Point1_y1 = Math.Min(Point1_y1, Point1.Y)
 
                                 dd1 = Val(_Data.SDshape(j, 5) / 2)
                                 sh_id = CadAddCircle(Cad1.hDwg, Point1.X, Point1.Y, 0, dd1)
