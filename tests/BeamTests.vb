@@ -174,6 +174,24 @@ Public Class BeamTests
     End Sub
 
     <Fact>
+    Public Sub ADeepBeamKeepsEachMiddleLinkLimitAndTheFrameHoldsTheStoreysSections()
+        Dim f As Beamstory = OpenBeamstory()
+        ' 60 deep, 4 cover: half of 56 is held to 25, then to 12 x Ø18 = 21.6, rounded to 20.
+        For i As Integer = 1 To _Data.nBeam
+            _Data.BeamLine(i, 17) = "60"
+        Next
+        Dim d As CadDrawing = PressDraw(f, False, Sub()
+                                                      f.combo_target_story_beam.Text = "STORY1"
+                                                      f.chkuserkadr.Checked = False
+                                                  End Sub)
+        Assert.Equal("20", _Data.BeamLine(5, 69))
+        ' STORY2's beams come first and are not drawn: the frame starts 3 m left of the section.
+        Dim frame As CadEntity = d.OnLayer("0").Single(Function(e) e.Kind = "Rect")
+        Dim title As CadEntity = d.Entities.Single(Function(e) e.Kind = "Text" AndAlso ("" & e.Text).StartsWith("Section 1"))
+        Assert.Equal(title.Points(0).X - 3, frame.Points(0).X, 3)
+    End Sub
+
+    <Fact>
     Public Sub SlabSheetDrawsEachStoreysFramingPlanUnderItsSlabPlan()
         OpenBeamstory()
         Dim s As slab = [structure].My.MyProject.Forms.slab

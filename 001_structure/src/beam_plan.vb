@@ -981,15 +981,17 @@ Partial Module beam_plan
                         kh1 = Mazrab_B(kh1, Val(Beamstory.txt_kh_round.Text))
                     End If
 
-                    ' The three limits form an ElseIf chain, so at most one is applied: the
-                    ' first one the value exceeds. Example: (60 minus 5) divided by 2 is 27.5,
-                    ' which becomes 25.
+                    ' kh2 is the least of half of (column 17 minus column 20), 25, 12 times the
+                    ' smaller end diameter and 36 times the stirrup diameter. Example: (60
+                    ' minus 5) divided by 2 is 27.5, and 12 times 1.6 makes it 19.2.
                     kh2 = Round(((Val(BeamLine(CInt(x_bar), 17)) - Val(BeamLine(CInt(x_bar), 20))) / 2), 1)
                     If kh2 > 25 Then
                         kh2 = 25
-                    ElseIf kh2 > 12 * Math.Min(phi_bar_s, phi_bar_e) Then
+                    End If
+                    If kh2 > 12 * Math.Min(phi_bar_s, phi_bar_e) Then
                         kh2 = 12 * Math.Min(phi_bar_s, phi_bar_e)
-                    ElseIf kh2 > 36 * phi_lan_gir2 Then
+                    End If
+                    If kh2 > 36 * phi_lan_gir2 Then
                         kh2 = 36 * phi_lan_gir2
                     End If
                     If Val(Beamstory.txt_kh_round.Text) = 0 Then
@@ -1022,9 +1024,11 @@ Partial Module beam_plan
                     kh2 = Round(((Val(BeamLine(CInt(x_bar), 17)) - Val(BeamLine(CInt(x_bar), 20))) / 2), 1)
                     If kh2 > 25 Then
                         kh2 = 25
-                    ElseIf kh2 > 12 * Math.Min(phi_bar_s, phi_bar_e) Then
+                    End If
+                    If kh2 > 12 * Math.Min(phi_bar_s, phi_bar_e) Then
                         kh2 = 12 * Math.Min(phi_bar_s, phi_bar_e)
-                    ElseIf kh2 > 36 * phi_lan_gir2 Then
+                    End If
+                    If kh2 > 36 * phi_lan_gir2 Then
                         kh2 = 36 * phi_lan_gir2
                     End If
                     If Val(Beamstory.txt_kh_round.Text) = 0 Then
@@ -1121,13 +1125,13 @@ Partial Module beam_plan
 
                     draw_beam_section_madule(i, x_b, y_b)
                 End If
+                ' The bounds use the larger of the two columns' last positions, updated for
+                ' the beams drawn only. Both x positions start at 0.
+                If x_min >= Max(x_b, xb) Then x_min = Max(x_b, xb)
+                If yb_min >= Max(y_b, yb) Then yb_min = Max(y_b, yb)
+                If x_max <= Max(x_b, xb) Then x_max = Max(x_b, xb)
+                If yb_max <= Max(y_b, yb) Then yb_max = Max(y_b, yb)
             End If
-            ' The bounds use the larger of the two columns' last positions and are updated for
-            ' hidden beams too. Both x positions start at 0.
-            If x_min >= Max(x_b, xb) Then x_min = Max(x_b, xb)
-            If yb_min >= Max(y_b, yb) Then yb_min = Max(y_b, yb)
-            If x_max <= Max(x_b, xb) Then x_max = Max(x_b, xb)
-            If yb_max <= Max(y_b, yb) Then yb_max = Max(y_b, yb)
         Next
 
         If Beamstory.chkuserkadr.Checked = False Then
