@@ -37,6 +37,10 @@ Public Class ErrorCheckTests
                                   ' A combination name longer than 7 characters, on its two lines.
                                   Return l.Replace("DCON1", "DCONCRETE1")
                               End Function)
+        ' B1 on STORY2 has two Ø14 through at top and bottom, as the beam sheet leaves it: 3.08
+        ' cm² meets the two-bar rule.
+        _Data.BeamLine(1, 45) = "3.08"
+        _Data.BeamLine(1, 46) = "3.08"
         Dim language = _Data.Language
         _Data.Language = "0"
         Assert.Equal({"COMBO | DCONCRETE1 | - | Character lenght of Combo DCONCRETE1 is more than maximum allowed. Maximum character allowed for combo name is 7.",

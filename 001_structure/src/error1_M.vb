@@ -663,7 +663,7 @@ TableEndFound:
             ' Both fields must be present for this test. 2.26 is two 12 mm bars at about 1.13
             ' square centimetres each, in line with the Persian message asking for two bars of at
             ' least 12 mm at top and bottom.
-            If (Val(BeamLine(Iitem, 45)) < 5.08 Or Val(BeamLine(Iitem, 46)) < 2.26) And (BeamLine(Iitem, 45) <> "") And (BeamLine(Iitem, 46) <> "") Then
+            If (Val(BeamLine(Iitem, 45)) < 2.26 Or Val(BeamLine(Iitem, 46)) < 2.26) And (BeamLine(Iitem, 45) <> "") And (BeamLine(Iitem, 46) <> "") Then
                 error1.DG1.Rows.Add()
                 error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(0).Value = "Beam"
                 error1.DG1.Rows(error1.DG1.RowCount - 1).Cells(1).Value = BeamLine(Iitem, 1)
