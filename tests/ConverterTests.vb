@@ -94,11 +94,25 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
-    Public Sub MergeWithNoFileChosenAsksForThemAndCanBeRunAgain()
+    Public Sub MergeWithAFileMissingSaysSoAndWritesNothing()
         Dim m = MergeForm("", "", "")
         Assert.Equal(1, CloseMessages(Sub() m.Button4.PerformClick()))
         Assert.True(m.Button4.Enabled)
         Assert.False(m.UseWaitCursor)
+        ' The save folder chosen after a cancelled file choice: the folder dialog comes up.
+        m.OpenFileDialog1.FileName = ""
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub() Application.OpenForms(Application.OpenForms.Count - 1).Close()
+        t.Start()
+        m.Button3.PerformClick()
+        t.Stop()
+        m.Close()
+        ' A second file that cannot be read: its error alone, and no merged file.
+        File.WriteAllLines(Path.Combine(Work, "alone.txt"), {"  STORY2  C1  C50X50  0  25.000"})
+        File.Delete(Path.Combine(Work, "ECD-merge_alone.txt"))
+        m = MergeForm(Path.Combine(Work, "alone.txt"), Path.Combine(Work, "missing.txt"), Work)
+        Assert.Equal(1, CloseMessages(Sub() m.Button4.PerformClick()))
+        Assert.False(File.Exists(Path.Combine(Work, "ECD-merge_alone.txt")))
         m.Close()
     End Sub
 End Class

@@ -73,8 +73,7 @@ Public Class merge_output
         Else
             Select Case combo_etabsversion.SelectedIndex
                 Case 0
-                    read_text()
-                    merge_text()
+                    If read_text() Then merge_text()
                 Case 1
                     ' The copy must exist before merg_access opens it. Tables that are not merged
                     ' keep the first file's data this way.
@@ -111,18 +110,19 @@ Public Class merge_output
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim strfilename3 As String = OpenFileDialog1.FileName
-        ' The folder dialog starts in the folder of the last file picked, so OpenFileDialog1 is
-        ' expected to have been used first.
-        Dim newFile As New IO.FileInfo(strfilename3)
-        Dim filenewpath As String
-        filenewpath = newFile.DirectoryName
-        FolderBrowserDialog1.SelectedPath = filenewpath
+        ' The folder dialog starts in the folder of the last file picked, if a file was picked.
+        If strfilename3 <> "" Then
+            Dim newFile As New IO.FileInfo(strfilename3)
+            Dim filenewpath As String
+            filenewpath = newFile.DirectoryName
+            FolderBrowserDialog1.SelectedPath = filenewpath
+        End If
         FolderBrowserDialog1.ShowDialog()
         strsavepath = FolderBrowserDialog1.SelectedPath
         txt_savepath.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
-    Private Sub read_text()
+    Private Function read_text() As Boolean
         ' Each merge starts from empty lines and words.
         ReDim file1_line(99999), file2_line(99999), file1_word(99999, 99), file2_word(99999, 99), filesave_line(99999)
         Try
@@ -181,13 +181,14 @@ Public Class merge_output
             nlinefile2 = nline
 
             objReader2.Close()
-
+            Return True
         Catch ex As Exception
             MsgBox(Err.Description)
+            Return False
         Finally
 
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Lines are paired by position, so both reports must have the same layout line for line. Equal
@@ -348,7 +349,13 @@ Public Class merge_output
         LeaderRow2.Close()
 
         ' merge values
-        If nlinefile1 <> nlinefile2 Then MsgBox("The input files are from different projects.")
+        If nlinefile1 <> nlinefile2 Then
+            MsgBox("The input files are from different projects.")
+            conn1.Close()
+            conn2.Close()
+            connout.Close()
+            Exit Sub
+        End If
         For j = 1 To nlinefile1
             For k = 1 To ncol
                 ' The rule is the same as in the text merge: the larger Val if either cell is
@@ -415,7 +422,13 @@ Public Class merge_output
         LeaderRow2.Close()
 
         ' merge values
-        If nlinefile1 <> nlinefile2 Then MsgBox("The input files are from different projects.")
+        If nlinefile1 <> nlinefile2 Then
+            MsgBox("The input files are from different projects.")
+            conn1.Close()
+            conn2.Close()
+            connout.Close()
+            Exit Sub
+        End If
         For j = 1 To nlinefile1
             For k = 1 To ncol
                 If IsNumeric(file1_word(j, k)) Or IsNumeric(file2_word(j, k)) Then
