@@ -74,7 +74,9 @@ Module slab_m
             End While
             con.Close()
         Catch ex As Exception
-
+            ' Shown also when conection_to_db_slab could not open the database, since con.Open
+            ' fails here again.
+            MsgBox(ex.Message)
         End Try
     End Sub
 
