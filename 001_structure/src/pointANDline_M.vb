@@ -84,7 +84,7 @@ Module pointANDline_M
         If A_start.X = A_end.X Then
             slope_A = 1523
         Else
-            slope_A = Math.Round((A_end.Y - A_start.Y) / (A_end.X - A_start.X), 1)
+            slope_A = (A_end.Y - A_start.Y) / (A_end.X - A_start.X)
         End If
 
 
@@ -95,12 +95,13 @@ Module pointANDline_M
         If (Math.Abs(teta) = 90) Or (Math.Abs(teta) = 270) Or (Math.Abs(teta) = 450) Then
             slope_B = 1523
         Else
-            slope_B = Math.Round(Math.Tan(teta * Math.PI / 180), 1)
+            slope_B = Math.Tan(teta * Math.PI / 180)
         End If
 
 
-        ' When the slopes are equal this returns B itself, and the flag stays False.
-        If slope_A = slope_B Then
+        ' When the slopes are less than 0.000001 apart this returns B itself, and the flag stays
+        ' False.
+        If Math.Abs(slope_A - slope_B) < 0.000001 Then
             Dim x As Double = B.X
             Dim y As Double = B.Y
             CrossPoint = New Point(CInt(x), CInt(y))

@@ -10,21 +10,21 @@ Module tie_beam
         Dim ma As Double, mb As Double
         Dim xa As Double, ya As Double
         If A_start.X = A_end.X Then
-            ' 1523 marks a vertical line. Slopes are rounded to one decimal, so nearly equal
-            ' slopes count as parallel.
+            ' 1523 marks a vertical line. Slopes less than 0.000001 apart count as parallel, so
+            ' the tangent's rounding error gives no far crossing.
             ma = 1523 ''line A is parallel to Y
         Else
-            ma = Math.Round((A_end.Y - A_start.Y) / (A_end.X - A_start.X), 1)
+            ma = (A_end.Y - A_start.Y) / (A_end.X - A_start.X)
         End If
 
         If Math.Abs(teta) = 90 Or Math.Abs(teta) = 270 Or Math.Abs(teta) = 450 Or Math.Abs(teta) = 630 Or Math.Abs(teta) = 810 Or Math.Abs(teta) = 990 Then
             mb = 1523 '; line B is parallel to Y 
         Else
-            mb = Math.Round(Math.Tan(teta * 3.141592653589793 / 180), 1)
+            mb = Math.Tan(teta * 3.141592653589793 / 180)
         End If
 
         '; Check if the lines are parallel.
-        If ma = mb Then
+        If Math.Abs(ma - mb) < 0.000001 Then
             ' For parallel lines the function returns B and leaves the flag false.
             xa = B.X
             ya = B.Y
