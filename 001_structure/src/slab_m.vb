@@ -45,6 +45,8 @@ Module slab_m
             Dim cmd As OleDbCommand
             Dim reader As OleDbDataReader
             Dim counter As Integer = 1
+            ' A table that is missing or empty leaves no rows of an earlier project.
+            Slab_nConcSlabDesign = 0
             cmd = New OleDbCommand()
             reader = Nothing
             cmd.Connection = con
