@@ -351,10 +351,7 @@ Public Class merge_output
         ' merge values
         If nlinefile1 <> nlinefile2 Then
             MsgBox("The input files are from different projects.")
-            conn1.Close()
-            conn2.Close()
-            connout.Close()
-            Exit Sub
+            GoTo close_all
         End If
         For j = 1 To nlinefile1
             For k = 1 To ncol
@@ -424,10 +421,7 @@ Public Class merge_output
         ' merge values
         If nlinefile1 <> nlinefile2 Then
             MsgBox("The input files are from different projects.")
-            conn1.Close()
-            conn2.Close()
-            connout.Close()
-            Exit Sub
+            GoTo close_all
         End If
         For j = 1 To nlinefile1
             For k = 1 To ncol
@@ -459,6 +453,7 @@ Public Class merge_output
             cmdout.Parameters.Clear()
         Next
 
+close_all:
         conn1.Close()
         conn2.Close()
         connout.Close()
