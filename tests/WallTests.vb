@@ -24,24 +24,28 @@ Public Class WallTests
         Assert.True(p.load_project(Path.Combine(copies, "walls.e2k"), Path.Combine(copies, "walls_frame.txt"), Path.Combine(copies, "walls_pier.txt")))
     End Sub
 
-    <Fact>
-    Public Sub OkDrawsEveryPierWithTheBarsOfItsDesign()
-        Dim settings = Path.Combine([structure].My.Application.Info.DirectoryPath, "wall.bravovia.ir")
-        If File.Exists(settings) Then File.Delete(settings)
-        LoadProject()
-        ' Loading ran the licence check, which put the serial after "ECD Serial :", so OK shows
-        ' no lock message.
+    ''' <summary>Opens wall1 as the main menu does, lets edit set it up, presses OK and returns the
+    ''' drawing. Loading ran the licence check, which put the serial after "ECD Serial :", so OK shows
+    ''' no lock message.</summary>
+    Private Shared Function PressOk(Optional ByVal edit As Action(Of wall1) = Nothing) As CadDrawing
         Dim w = [structure].My.MyProject.Forms.wall1
         Dim ok As EventHandler = Sub()
-                                     ' STORY1 allows vertical bars 10 cm apart at most.
-                                     w.DG_story.Rows(1).Cells(2).Value = "10"
+                                     If edit IsNot Nothing Then edit(w)
                                      w.ButtonX4.PerformClick()
                                  End Sub
         AddHandler w.Shown, ok
         w.ShowDialog()
         RemoveHandler w.Shown, ok
+        Return CadDrawing.FromHandle([structure].My.MyProject.Forms.Cad1.hDwg)
+    End Function
 
-        Dim d = CadDrawing.FromHandle([structure].My.MyProject.Forms.Cad1.hDwg)
+    <Fact>
+    Public Sub OkDrawsEveryPierWithTheBarsOfItsDesign()
+        Dim settings = Path.Combine([structure].My.Application.Info.DirectoryPath, "wall.bravovia.ir")
+        If File.Exists(settings) Then File.Delete(settings)
+        LoadProject()
+        ' STORY1 allows vertical bars 10 cm apart at most.
+        Dim d = PressOk(Sub(w) w.DG_story.Rows(1).Cells(2).Value = "10")
         Dim texts = d.Entities.Where(Function(e) e.Kind = "Text").Select(Function(e) e.Text).ToList()
         ' One elevation per storey of each pier, at 1:100 of the drawing units.
         Assert.Equal(2, texts.Where(Function(t) t = "P1(UNIFORM[D])").Count())
@@ -79,13 +83,7 @@ Public Class WallTests
                         If l.Contains("Ratio         Combo") Then Return l & vbLf & "STORY2   " & check & vbLf & "STORY1   " & check
                         Return l.Replace("DESIGNCHECKUNIFORM ""DESIGN""", "DESIGNCHECKUNIFORM ""CHECK""")
                     End Function)
-        Dim w = [structure].My.MyProject.Forms.wall1
-        Dim ok As EventHandler = Sub() w.ButtonX4.PerformClick()
-        AddHandler w.Shown, ok
-        w.ShowDialog()
-        RemoveHandler w.Shown, ok
-
-        Dim d = CadDrawing.FromHandle([structure].My.MyProject.Forms.Cad1.hDwg)
+        Dim d = PressOk()
         Dim titles = d.Entities.Where(Function(e) e.Kind = "Text" AndAlso ("" & e.Text).StartsWith("Shear Wall Section: ")).ToList()
         Assert.Equal({"SDW2", "Section 1", "Section 2"}, titles.Select(Function(e) e.Text.Substring(20)).OrderBy(Function(t) t, StringComparer.Ordinal))
         Dim hatches = d.Entities.Where(Function(e) e.Kind = "Hatch" AndAlso e.Text = "ANSI31").ToList()
